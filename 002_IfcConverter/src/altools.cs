@@ -1,0 +1,829 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Runtime.InteropServices;//追加
+
+namespace IfcConverter
+{
+    /// <summary>
+    /// Prism made by extruding the polygon pnt by length along the axis that hk names; MakeFace
+    /// fills face_p with triangle corners and face_v with one unit normal per triangle.
+    /// </summary>
+    public class CSweptN : ElementInfo
+    {
+        public List<OpenTK.Vector3d> pnt;
+        /// <summary>
+        /// npnt is the count actually used and must not exceed pnt.Count; MakeFace indexes pnt by
+        /// it.
+        /// </summary>
+        public int npnt;
+        public OpenTK.Vector3d Location;
+        public double length;
+        public Houkou hk;
+
+        public CSweptN()
+		{
+            Initial();
+		}
+        
+        /// <summary>
+        /// Resets to an empty profile with unit length along the xy_z direction, white, fully
+        /// opaque, layer 0.
+        /// </summary>
+        public void Initial()
+        {
+            pnt = new List<OpenTK.Vector3d>();
+            npnt = 0;
+            Location = new OpenTK.Vector3d(0.0, 0.0, 0.0);
+            length = 1.0;
+            hk = Houkou.xy_z;
+
+            layerNo = 0;
+			cR = 255;  cG = 255;  cB = 255;  cA = 1.0; 
+			face_p = new List<OpenTK.Vector3d>();
+			face_v = new List<OpenTK.Vector3d>();
+			face_p.Clear();
+			face_v.Clear();
+        }
+
+        /// <summary>
+        /// Earlier builder kept alongside MakeFace; it maps the profile per axis by hand and
+        /// ignores Location.
+        /// </summary>
+        private void MakeFace_OLD()
+        {
+            double[] x = new double[npnt];
+            double[] y = new double[npnt];
+            if (hk == Houkou.yz_x){
+                for (int i = 0; i < npnt; i++)
+                {
+                    x[i] = -pnt[i].Y;
+                }
+            }
+            else{
+                for (int i = 0; i < npnt; i++)
+                {
+                    x[i] = pnt[i].X;
+                }
+            }
+            if (hk == Houkou.xy_z) {
+                for (int i = 0; i < npnt; i++){
+                    y[i] = pnt[i].Y;
+                }
+            }
+            else{
+                for (int i = 0; i < npnt; i++){
+                    y[i] = pnt[i].Z;
+                }
+            }
+            int[] ip = new int[npnt];
+            int[] ib = new int[npnt];
+            int[] ic = new int[npnt];
+            int n, err;
+            n = npnt - 2;
+            // The triangulator fills ip, ib and ic with the three corner indices of each of the n
+            // triangles.
+            err = CalTool.jrtrng(x, y, npnt, ip, ib, ic, n);
+            if (err != 0)
+            {
+                return;
+            }
+            face_p.Clear();
+            if (hk == Houkou.xy_z)  //xy平面ポリゴンの面、床、天井
+            {                
+                // The sign of length decides the cap winding so both caps face outward whichever
+                // way the prism is extruded.
+                if (length > 0.0001){
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        pv.X = x[ip[i]];  pv.Y = y[ip[i]];  pv.Z = pnt[0].Z;
+                        face_p.Add(pv);
+                        pv.X = x[ic[i]];  pv.Y = y[ic[i]];  pv.Z = pnt[0].Z;
+                        face_p.Add(pv);
+                        pv.X = x[ib[i]];  pv.Y = y[ib[i]];  pv.Z = pnt[0].Z;
+                        face_p.Add(pv);
+                    }
+                }
+                else{
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        pv.X = x[ip[i]];  pv.Y = y[ip[i]];  pv.Z = pnt[0].Z;
+                        face_p.Add(pv);
+                        pv.X = x[ib[i]];  pv.Y = y[ib[i]];  pv.Z = pnt[0].Z;
+                        face_p.Add(pv);
+                        pv.X = x[ic[i]];  pv.Y = y[ic[i]];  pv.Z = pnt[0].Z;
+                        face_p.Add(pv);
+                    }
+                }
+            } 
+            else if (hk == Houkou.yz_x)
+            {
+                if (length > 0.0001){
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        pv.X = pnt[0].X;  pv.Y = -x[ip[i]];  pv.Z = y[ip[i]];
+                        face_p.Add(pv);
+                        pv.X = pnt[0].X;  pv.Y = -x[ib[i]];  pv.Z = y[ib[i]];
+                        face_p.Add(pv);
+                        pv.X = pnt[0].X;  pv.Y = -x[ic[i]];  pv.Z = y[ic[i]];
+                        face_p.Add(pv);
+                    }
+                }
+                else{
+                    for (int i = 0; i < n; i++){
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = pnt[0].X;  pv.Y = -x[ip[i]];  pv.Z = y[ip[i]];
+                            face_p.Add(pv);
+                            pv.X = pnt[0].X;  pv.Y = -x[ic[i]];  pv.Z = y[ic[i]];
+                            face_p.Add(pv);
+                            pv.X = pnt[0].X;  pv.Y = -x[ib[i]];  pv.Z = y[ib[i]];
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+            } 
+            else
+            {
+                if (length > 0.0001){
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = x[ip[i]];  pv.Y = pnt[0].Y;  pv.Z = y[ip[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ib[i]];  pv.Y = pnt[0].Y;  pv.Z = y[ib[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ic[i]];  pv.Y = pnt[0].Y;  pv.Z = y[ic[i]];
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+                else{
+                    for (int i = 0; i < n; i++){
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = x[ip[i]];  pv.Y = pnt[0].Y;  pv.Z = y[ip[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ic[i]];  pv.Y = pnt[0].Y;  pv.Z = y[ic[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ib[i]];  pv.Y = pnt[0].Y;  pv.Z = y[ib[i]];
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+            }
+            //高さの面
+            if (hk == Houkou.xy_z)  //xy平面ポリゴンの面、床、天井
+            {
+                if (length > 0.0001){
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = x[ip[i]];  pv.Y = y[ip[i]];  pv.Z = pnt[0].Z + length;
+                            face_p.Add(pv);
+                            pv.X = x[ib[i]];  pv.Y = y[ib[i]];  pv.Z = pnt[0].Z + length;
+                            face_p.Add(pv);
+                            pv.X = x[ic[i]];  pv.Y = y[ic[i]];  pv.Z = pnt[0].Z + length;
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+                else{
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = x[ip[i]];  pv.Y = y[ip[i]];  pv.Z = pnt[0].Z + length;
+                            face_p.Add(pv);
+                            pv.X = x[ic[i]];  pv.Y = y[ic[i]];  pv.Z = pnt[0].Z + length;
+                            face_p.Add(pv);
+                            pv.X = x[ib[i]];  pv.Y = y[ib[i]];  pv.Z = pnt[0].Z + length;
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+            } 
+            else if (hk == Houkou.yz_x)
+            {
+                if (length > 0.0001){
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = pnt[0].X + length;  pv.Y = -x[ip[i]];  pv.Z = y[ip[i]];
+                            face_p.Add(pv);
+                            pv.X = pnt[0].X + length;  pv.Y = -x[ic[i]];  pv.Z = y[ic[i]];
+                            face_p.Add(pv);
+                            pv.X = pnt[0].X + length;  pv.Y = -x[ib[i]];  pv.Z = y[ib[i]];
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+                else{
+                    for (int i = 0; i < n; i++)
+                    {
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = pnt[0].X + length;  pv.Y = -x[ip[i]];  pv.Z = y[ip[i]];
+                            face_p.Add(pv);
+                            pv.X = pnt[0].X + length;  pv.Y = -x[ib[i]];  pv.Z = y[ib[i]];
+                            face_p.Add(pv);
+                            pv.X = pnt[0].X + length;  pv.Y = -x[ic[i]];  pv.Z = y[ic[i]];
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+            } 
+            else
+            {
+                if (length > 0.0001){
+                    for (int i = 0; i < n; i++){
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = x[ip[i]];  pv.Y = pnt[0].Y + length;  pv.Z = y[ip[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ic[i]];  pv.Y = pnt[0].Y + length;  pv.Z = y[ic[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ib[i]];  pv.Y = pnt[0].Y + length;  pv.Z = y[ib[i]];
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+                else{
+                    for (int i = 0; i < n; i++){
+                        OpenTK.Vector3d pv;
+                        {
+                            pv.X = x[ip[i]];  pv.Y = pnt[0].Y + length;  pv.Z = y[ip[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ib[i]];  pv.Y = pnt[0].Y + length;  pv.Z = y[ib[i]];
+                            face_p.Add(pv);
+                            pv.X = x[ic[i]];  pv.Y = pnt[0].Y + length;  pv.Z = y[ic[i]];
+                            face_p.Add(pv);
+                        }
+                    }
+                }
+            }
+            // Side walls use pnt directly rather than the remapped x and y arrays.
+            if (hk == Houkou.xy_z){
+                if (length > 0.0001){
+                    for (int i = 0; i < npnt; i++){
+                        int ii;
+                        ii = i + 1;
+                        if (ii >= npnt){ ii = 0; }
+                        OpenTK.Vector3d pv;
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z + length;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z + length;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z + length;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                    }
+                }
+                else{
+                    for (int i = 0; i < npnt; i++){
+                        int ii;
+                        ii = i + 1;
+                        if (ii >= npnt){ ii = 0; }
+                        OpenTK.Vector3d pv;
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z + length;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z + length;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z + length;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                    }
+                }
+            }
+            else if (hk == Houkou.yz_x)
+            {
+                if (length > 0.0001) {
+                    for (int i = 0; i < npnt; i++) {
+                        int ii;
+                        ii = i + 1;
+                        if (ii >= npnt) { ii = 0; }
+                        OpenTK.Vector3d pv;
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X + length;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X + length;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X + length;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                    }
+                }
+                else{
+                    for (int i = 0; i < npnt; i++){
+                        int ii;
+                        ii = i + 1;
+                        if (ii >= npnt){ ii = 0; }
+                        OpenTK.Vector3d pv;
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X + length;   pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X + length;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X + length;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                    }
+                }
+            }
+            else{
+                if (length > 0.0001) {
+                    for (int i = 0; i < npnt; i++) {
+                        int ii;
+                        ii = i + 1;
+                        if (ii >= npnt) { ii = 0; }
+                        OpenTK.Vector3d pv;
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y + length;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y + length;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y + length;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                    }
+                }
+                else{
+                    for (int i = 0; i < npnt; i++){
+                        int ii;
+                        ii = i + 1;
+                        if (ii >= npnt){ ii = 0; }
+                        OpenTK.Vector3d pv;
+                        pv.X = pnt[i].X;   pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;   pv.Y = pnt[ii].Y + length;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y + length;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y + length;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[i].X;  pv.Y = pnt[i].Y;  pv.Z = pnt[i].Z;
+                        face_p.Add(pv);
+                        pv.X = pnt[ii].X;  pv.Y = pnt[ii].Y;  pv.Z = pnt[ii].Z;
+                        face_p.Add(pv);
+                    }
+                }
+            }
+            //各面の法線ベクトル更新
+            face_v.Clear();
+            // One normal per triangle, in the order the triangles were added.
+            for (int i = 0; i < face_p.Count / 3; i++)
+            {
+                OpenTK.Vector3d cl, cl1, nom;
+                cl = face_p[i * 3 + 1] - face_p[i * 3];
+                cl1 = face_p[i * 3 + 2] - face_p[i * 3 + 1];
+                nom = OpenTK.Vector3d.Cross(cl, cl1);
+                nom.Normalize();
+                face_v.Add(new OpenTK.Vector3d(nom));
+            }
+        }
+
+        /// <summary>
+        /// Builds the prism mesh in world space from a profile in local coordinates.
+        /// </summary>
+        public override void MakeFace()
+        {
+            int i, k;
+            OpenTK.Vector3d X, Y, Z, Z2;
+            OpenTK.Vector3d pnt3;
+            OpenTK.Vector3d[] w_pnt;
+            if (hk == Houkou.xy_z)
+            {
+                X = new OpenTK.Vector3d(0.0, 0.0, 1.0);
+                Y = new OpenTK.Vector3d(1.0, 0.0, 0.0);
+                Z2 = new OpenTK.Vector3d(0.0, 0.0, 1.0);
+            }
+            else if (hk == Houkou.xz_y)
+            {
+                X = new OpenTK.Vector3d(0.0, -1.0, 0.0);
+                Y = new OpenTK.Vector3d(1.0, 0.0, 0.0);
+                Z2 = new OpenTK.Vector3d(0.0, 0.0, -1.0);
+            }
+            else
+            {
+                X = new OpenTK.Vector3d(1.0, 0.0, 0.0);
+                Y = new OpenTK.Vector3d(0.0, 1.0, 0.0);
+                Z2 = new OpenTK.Vector3d(0.0, 0.0, 1.0);
+            }
+            // Z completes a right-handed frame from X and Y so the profile plane is mapped without
+            // mirroring.
+            Z = OpenTK.Vector3d.Cross(X, Y);
+
+            double[] x = new double[npnt];
+            double[] y = new double[npnt];
+            double[] z = new double[npnt];
+            for (i = 0; i < npnt; i++)
+            {
+                x[i] = pnt[i].X;
+                y[i] = pnt[i].Y;
+                z[i] = pnt[i].Z;
+            }
+            int[] ip = new int[npnt];
+            int[] ib = new int[npnt];
+            int[] ic = new int[npnt];
+            int n, err;
+            n = npnt - 2;
+            // The triangulation runs on the raw X and Y of pnt whatever hk is, so the profile must
+            // be given in its own local plane; n = npnt - 2 is the triangle count of a simple
+            // polygon, e.g. 5 points give 3 triangles.
+            err = CalTool.jrtrng(x, y, npnt, ip, ib, ic, n);
+            // Any nonzero code from the triangulator leaves face_p and face_v exactly as they were
+            // before this call, so stale faces from an earlier build survive.
+            if (err != 0)
+            {
+                return;
+            }
+            w_pnt = new OpenTK.Vector3d[npnt];
+            for (i = 0; i < npnt; i++)
+            {
+                // Local x maps onto axis Y, local y onto Z = X × Y, and local z onto X, then the
+                // result is shifted by Location; for xy_z that sends local (1, 0, 0) to world (1,
+                // 0, 0) and local (0, 1, 0) to world (0, 1, 0).
+                w_pnt[i].X = x[i] * Y.X + y[i] * Z.X + z[i] * X.X + Location.X;
+                w_pnt[i].Y = x[i] * Y.Y + y[i] * Z.Y + z[i] * X.Y + Location.Y;
+                w_pnt[i].Z = x[i] * Y.Z + y[i] * Z.Z + z[i] * X.Z + Location.Z;
+            }
+            OpenTK.Vector3d[] w_pnt2 = new OpenTK.Vector3d[npnt];
+            // pnt3 is the extrusion direction Z2 passed through the same mapping; for xy_z it
+            // works out to (0, 0, 1), so the far cap sits length above the base along world Z.
+            pnt3.X = (double)(Z2.X * Y.X + Z2.Y * Z.X + Z2.Z * X.X);
+            pnt3.Y = (double)(Z2.X * Y.Y + Z2.Y * Z.Y + Z2.Z * X.Y);
+            pnt3.Z = (double)(Z2.X * Y.Z + Z2.Y * Z.Z + Z2.Z * X.Z);
+            for (i = 0; i < npnt; i++)
+            {
+                w_pnt2[i].X = w_pnt[i].X + pnt3.X * length;
+                w_pnt2[i].Y = w_pnt[i].Y + pnt3.Y * length;
+                w_pnt2[i].Z = w_pnt[i].Z + pnt3.Z * length;
+            }
+            face_p.Clear();
+            // k picks the winding so that normals point outward: a negative length flips which cap
+            // is outside, and xz_y has a mirrored basis, so its choice is the reverse of the other
+            // two directions.
+            if (hk == Houkou.xz_y)
+            {
+                if (length > 0.0001){
+                    k = 0;
+                }
+                else{
+                    k = 1;
+                }
+            }
+            else if (length > 0.0001){
+                k = 1;
+            }
+            else{
+                k = 0;
+            }
+            // Within this block k is reused as the wrap-around index of the side walls once it has
+            // chosen the branch, which is harmless only because the branch test has already run.
+            if (k == 0)
+            {
+                for (i = 0; i < n; i++)
+                {
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[ip[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[ib[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[ic[i]]));
+                }
+                for (i = 0; i < n; i++)
+                {
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[ip[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[ic[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[ib[i]]));
+                }
+                // Each polygon edge i to i+1 becomes one side quad split into two triangles; the
+                // index wraps so the last point joins the first, closing the wall.
+                for (i = 0; i < npnt; i++)
+                {
+                    k = i + 1;
+                    if (k >= npnt){k = 0;}
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[i].X, w_pnt[i].Y, w_pnt[i].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[i].X, w_pnt2[i].Y, w_pnt2[i].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[k].X, w_pnt2[k].Y, w_pnt2[k].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[k].X, w_pnt2[k].Y, w_pnt2[k].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[k].X, w_pnt[k].Y, w_pnt[k].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[i].X, w_pnt[i].Y, w_pnt[i].Z));
+                }
+            }
+            else
+            {
+                for (i = 0; i < n; i++)
+                {
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[ip[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[ic[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[ib[i]]));
+                }
+                for (i = 0; i < n; i++)
+                {
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[ip[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[ib[i]]));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[ic[i]]));
+                }
+                for (i = 0; i < npnt; i++)
+                {
+                    k = i + 1;
+                    if (k >= npnt){k = 0;}
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[i].X, w_pnt[i].Y, w_pnt[i].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[k].X, w_pnt2[k].Y, w_pnt2[k].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[i].X, w_pnt2[i].Y, w_pnt2[i].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt2[k].X, w_pnt2[k].Y, w_pnt2[k].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[i].X, w_pnt[i].Y, w_pnt[i].Z));
+                    face_p.Add(new OpenTK.Vector3d(w_pnt[k].X, w_pnt[k].Y, w_pnt[k].Z));
+                }
+            }
+            //各面の法線ベクトル
+            face_v.Clear();
+            // Normals come from (p1 - p0) × (p2 - p1) of each triangle, so they follow the winding
+            // chosen above; a degenerate triangle gives a zero cross product, which Normalize
+            // turns into NaN components.
+            for (i = 0; i < face_p.Count / 3; i++)
+            {
+                OpenTK.Vector3d cl, cl1, nom;
+                cl = face_p[i * 3 + 1] - face_p[i * 3];
+                cl1 = face_p[i * 3 + 2] - face_p[i * 3 + 1];
+                nom = OpenTK.Vector3d.Cross(cl, cl1);
+                nom.Normalize();
+                face_v.Add(new OpenTK.Vector3d(nom));
+            }
+        }
+    }
+
+    /// <summary>
+    /// Round pipe of diameter Tekfai swept along pnt, with bends of radius TekR split into SegNum
+    /// pieces and each ring cut into CirNum sides; the ends are closed with flat fans.
+    /// </summary>
+    public class CSweptD : ElementInfo
+    {
+        public List<OpenTK.Vector3d> pnt;
+        public int npnt;
+        public double TekR;
+        public int SegNum;
+        public int CirNum;
+        public double Tekfai;
+
+        public CSweptD()
+		{
+            Initial();
+		}
+        public void Initial()
+        {
+            pnt = new List<OpenTK.Vector3d>();
+            npnt = 0;
+            // Defaults give a 16-unit-thousandth diameter with a bend radius three times that
+            // size.
+            TekR = 0.048;
+            SegNum = 9;
+            CirNum = 24;
+            Tekfai = 0.016;
+
+            layerNo = 0;
+			cR = 255;  cG = 255;  cB = 255;  cA = 1.0; 
+			face_p = new List<OpenTK.Vector3d>();
+			face_v = new List<OpenTK.Vector3d>();
+			face_p.Clear();
+			face_v.Clear();
+        }
+
+        public override void MakeFace()
+        {
+            List<OpenTK.Vector3d> pnt_v = new List<OpenTK.Vector3d>();
+            List<List<OpenTK.Vector3d>> pnt_ring = new List<List<OpenTK.Vector3d>>();
+            List<OpenTK.Vector3d> CypPnt = new List<OpenTK.Vector3d>();
+            List<List<OpenTK.Vector3d>> CypRPnt = new List<List<OpenTK.Vector3d>>();
+            pnt_v.Clear();
+            pnt_ring.Clear();
+            // A two-point path needs no bends, so two rings are built straight at both ends.
+            if (npnt == 2)
+            {
+                OpenTK.Vector3d P0P1 = OpenTK.Vector3d.Subtract(pnt[1], pnt[0]);
+                P0P1.Normalize();
+
+                OpenTK.Vector3d x;
+                // When the direction has almost no X part it falls back to the X axis for the
+                // ring's first side vector, and otherwise uses a horizontal perpendicular to the
+                // path.
+                if ((System.Math.Abs(P0P1.X) < 0.00001) && (System.Math.Abs(P0P1.X) < 0.00001))
+                {
+                    x.X = 1.0; x.Y = 0.0; x.Z = 0.0;
+                }
+                else
+                {
+                    x.X = -P0P1.Y; x.Y = P0P1.X; x.Z = 0.0;
+                }
+                x = OpenTK.Vector3d.Normalize(x);
+                // x and y are both perpendicular to the path, so the ring lies in the plane across
+                // the pipe.
+                OpenTK.Vector3d y = OpenTK.Vector3d.Cross(x, P0P1);
+
+                List<OpenTK.Vector3d> pnt_r1 = new List<OpenTK.Vector3d>();
+                List<OpenTK.Vector3d> pnt_r2 = new List<OpenTK.Vector3d>();
+                // The loop runs to k = CirNum inclusive, so each ring holds CirNum + 1 points with
+                // the last one repeating the first; the face loops below depend on that duplicate
+                // to close the seam.
+                for (int k = 0; k <= CirNum; k++)
+                {
+                    OpenTK.Vector3d w_pnt;
+                    double fai = ((2.0 * System.Math.PI) / CirNum) * k;
+                    w_pnt.X = pnt[0].X + Tekfai * 0.5 * (x.X * System.Math.Cos(fai) + y.X * System.Math.Sin(fai));
+                    w_pnt.Y = pnt[0].Y + Tekfai * 0.5 * (x.Y * System.Math.Cos(fai) + y.Y * System.Math.Sin(fai));
+                    w_pnt.Z = pnt[0].Z + Tekfai * 0.5 * (x.Z * System.Math.Cos(fai) + y.Z * System.Math.Sin(fai));
+                    pnt_r1.Add(new OpenTK.Vector3d(w_pnt));
+                    w_pnt.X = pnt[1].X + Tekfai * 0.5 * (x.X * System.Math.Cos(fai) + y.X * System.Math.Sin(fai));
+                    w_pnt.Y = pnt[1].Y + Tekfai * 0.5 * (x.Y * System.Math.Cos(fai) + y.Y * System.Math.Sin(fai));
+                    w_pnt.Z = pnt[1].Z + Tekfai * 0.5 * (x.Z * System.Math.Cos(fai) + y.Z * System.Math.Sin(fai));
+                    pnt_r2.Add(new OpenTK.Vector3d(w_pnt));
+                }
+                pnt_v.Add(pnt[0]);
+                pnt_v.Add(pnt[1]);
+                pnt_ring.Add(pnt_r1);
+                pnt_ring.Add(pnt_r2);
+            }
+            else
+            {
+                List<OpenTK.Vector3d> pcrs = new List<OpenTK.Vector3d>();
+                OpenTK.Vector3d pv, pv2;
+                pv.X = 0.0; pv.Y = 0.0; pv.Z = 0.0;
+                pcrs.Clear();
+                int iflg = 0;
+                // Each inner point becomes a rounded bend from its two neighbours; iflg, pcrs and
+                // pv pass the last ring and centre of the previous bend on so consecutive bends
+                // join up.
+                for (int i = 1; i < npnt - 1; i++)
+                {
+                    CypPnt.Clear(); CypRPnt.Clear();
+                    CalTool.CreateCornerR(
+                    pnt[i - 1], pnt[i], pnt[i + 1],
+                    SegNum, CirNum, TekR, Tekfai,
+                    iflg, pcrs, pv,
+                    ref CypPnt, ref CypRPnt);
+                    pnt_v.AddRange(CypPnt);  //pcとpcrを格納
+                    pnt_ring.AddRange(CypRPnt);
+                    pcrs = pnt_ring[pnt_ring.Count() - 1];
+                    pv = pnt_v[pnt_v.Count() - 1];
+                    iflg = 1;
+                }
+                List<OpenTK.Vector3d> CypRPnt2 = new List<OpenTK.Vector3d>();
+                // The first bend ring is copied along the offset from its centre to pnt[0], making
+                // a start ring at the path's first point; the same is done at the end with the
+                // last point.
+                pv2 = OpenTK.Vector3d.Subtract(pnt[0], pnt_v[0]);
+                CypRPnt2.Clear();
+                for (int i = 0; i < pnt_ring[0].Count; i++)
+                {
+                    CypRPnt2.Add(OpenTK.Vector3d.Add(pnt_ring[0][i], pv2));
+                }
+                pnt_ring.Insert(0, CypRPnt2);
+                pnt_v.Insert(0, pnt[0]);
+                List<OpenTK.Vector3d> CypRPnt3 = new List<OpenTK.Vector3d>();
+                pv2 = OpenTK.Vector3d.Subtract(pnt[npnt - 1], pnt_v[pnt_v.Count - 1]);
+                CypRPnt3.Clear();
+                for (int i = 0; i < pnt_ring[pnt_ring.Count - 1].Count; i++)
+                {
+                    CypRPnt3.Add(OpenTK.Vector3d.Add(pnt_ring[pnt_ring.Count - 1][i], pv2));
+                }
+                pnt_ring.Add(CypRPnt3);
+                pnt_v.Add(pnt[npnt - 1]);
+            }
+            face_p.Clear();
+            // Neighbouring rings are joined by two triangles per side, which relies on every ring
+            // holding the same number of points.
+            for (int i = 0; i < pnt_v.Count - 1; i++)
+            {
+                for (int j = 0; j < pnt_ring[i].Count - 1; j++)
+                {
+                    face_p.Add(pnt_ring[i][j]);
+                    face_p.Add(pnt_ring[i + 1][j + 1]);
+                    face_p.Add(pnt_ring[i + 1][j]);
+                    face_p.Add(pnt_ring[i][j]);
+                    face_p.Add(pnt_ring[i][j + 1]);
+                    face_p.Add(pnt_ring[i + 1][j + 1]);
+                }
+            }
+            // Start cap as a fan from the centre pnt_v[0], wound the opposite way from the end cap
+            // so both face outward.
+            for (int i = 0; i < pnt_ring[0].Count - 1; i++)
+            {
+                face_p.Add(pnt_v[0]);
+                face_p.Add(pnt_ring[0][i + 1]);
+                face_p.Add(pnt_ring[0][i]);
+            }
+            for (int i = 0; i < pnt_ring[pnt_ring.Count - 1].Count - 1; i++)
+            {
+                // pnt_v and pnt_ring hold the same count here, so pnt_ring.Count - 1 also indexes
+                // the last centre point.
+                face_p.Add(pnt_v[pnt_ring.Count - 1]);
+                face_p.Add(pnt_ring[pnt_ring.Count - 1][i]);
+                face_p.Add(pnt_ring[pnt_ring.Count - 1][i + 1]);
+            }
+            //法線ベクトル
+            face_v.Clear();
+            for (int i = 0; i < face_p.Count / 3; i++)
+            {
+                OpenTK.Vector3d cl, cl1, nom;
+                cl = face_p[i * 3 + 1] - face_p[i * 3];
+                cl1 = face_p[i * 3 + 2] - face_p[i * 3 + 1];
+                nom = OpenTK.Vector3d.Cross(cl, cl1);
+                nom.Normalize();
+                face_v.Add(new OpenTK.Vector3d(nom));
+            }
+        }
+    }
+
+    /// <summary>
+    /// Four-cornered solid from pnt[0..3]; the default is the unit corner tetrahedron at the
+    /// origin.
+    /// </summary>
+    public class CPyramid3 : ElementInfo
+    {
+        public OpenTK.Vector3d[] pnt;      
+        public int npnt;
+
+        public CPyramid3()
+		{
+            Initial();
+		}
+        public void Initial()
+        {
+            // The array has room for 8 points but only the first four are read by MakeFace.
+            pnt = new OpenTK.Vector3d[8];
+            pnt[0].X = 0.0; pnt[0].Y = 0.0; pnt[0].Z = 0.0;
+            pnt[1].X = 0.0; pnt[1].Y = 1.0; pnt[1].Z = 0.0;
+            pnt[2].X = 1.0; pnt[2].Y = 0.0; pnt[2].Z = 0.0;
+            pnt[3].X = 0.0; pnt[3].Y = 0.0; pnt[3].Z = 1.0;
+            npnt = 4;
+            layerNo = 0;
+			cR = 255;  cG = 255;  cB = 255;  cA = 1.0; 
+			face_p = new List<OpenTK.Vector3d>();
+			face_v = new List<OpenTK.Vector3d>();
+			face_p.Clear();
+			face_v.Clear();
+        }
+
+        public override void MakeFace()
+        {
+            // Four triangles, one per face, each ordered so its cross-product normal points away
+            // from the opposite corner for the default point layout.
+            face_p.Clear();
+            face_p.Add(new OpenTK.Vector3d(pnt[0]));
+            face_p.Add(new OpenTK.Vector3d(pnt[1]));
+            face_p.Add(new OpenTK.Vector3d(pnt[2]));
+            face_p.Add(new OpenTK.Vector3d(pnt[0]));
+            face_p.Add(new OpenTK.Vector3d(pnt[2]));
+            face_p.Add(new OpenTK.Vector3d(pnt[3]));
+            face_p.Add(new OpenTK.Vector3d(pnt[1]));
+            face_p.Add(new OpenTK.Vector3d(pnt[0]));
+            face_p.Add(new OpenTK.Vector3d(pnt[3]));
+            face_p.Add(new OpenTK.Vector3d(pnt[2]));
+            face_p.Add(new OpenTK.Vector3d(pnt[1]));
+            face_p.Add(new OpenTK.Vector3d(pnt[3]));
+            //各面の法線ベクトル
+            face_v.Clear();
+            OpenTK.Vector3d cl, cl1, nom;
+            for (int i = 0; i < face_p.Count / 3; i++)
+            {
+                cl = face_p[i * 3 + 1] - face_p[i * 3];
+                cl1 = face_p[i * 3 + 2] - face_p[i * 3 + 1];
+                nom = OpenTK.Vector3d.Cross(cl, cl1);
+                nom.Normalize();
+                face_v.Add(new OpenTK.Vector3d(nom));
+            }
+        }
+
+    }
+
+
+
+
+
+}
