@@ -20,4 +20,30 @@ Public Enum Houkou
     yz_x
 End Enum
 
+''' <summary>
+''' 入力チェック結果（形状 jk に格納）
+''' </summary>
+Public Enum ErrorType
+    None = 0
+    RequiredInput = 2
+End Enum
+
+''' <summary>
+''' 1:平行投象 0:透視投象
+''' </summary>
+Public Enum glCameraType
+    Perspective = 0
+    Orthographic = 1
+End Enum
+
+''' <summary>
+''' マウス操作状態（10以上はピック）
+''' </summary>
+Public Enum glMouseState
+    None = -1
+    Rotate = 0
+    Pan = 1
+    Pasting = 11
+End Enum
+
 End Namespace

@@ -17,7 +17,7 @@ Module CalTool
         Dim ilen As Double
         Dim rate As Double
 
-        ilen = Vector3d.Distance(pa, pb)
+        ilen = (pa - pb).Length
 
         ' Coincident points give no direction, so pk is left unchanged and -1 is returned.
         If Math.Abs(ilen) < 10 ^ -10 Then

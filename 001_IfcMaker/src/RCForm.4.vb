@@ -15,6 +15,7 @@ Partial Public Class RCForm
     ''' rck.hpc is zero or below, the loops do not run and Item is left unchanged.
     ''' </summary>
     Public Sub createKakuhuku()
+        Dim rck As RCKihon = RCData.rck, hr As Hari = RCData.hr, LengthUnit As Double = PltParts.LengthUnit, Item As List(Of ElementInfo) = PltParts.Item
         '斜め方杖を作成する
         For i As Integer = 0 To rck.hrac - 1
             For j As Integer = 0 To rck.hpc - 1

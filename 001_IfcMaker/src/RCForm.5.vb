@@ -209,10 +209,10 @@ Partial Public Class RCForm
     ''' hrac - 1, so none of those leading kip or kira entries may be zero.
     ''' </summary>
     Public Sub createHLine()
-        hpl = New List(Of RCForm.HariLine)
-        khpl = New List(Of RCForm.HariLine)
-        hral = New List(Of RCForm.HariLine)
-        khral = New List(Of RCForm.HariLine)
+        hpl = New List(Of HariLine)
+        khpl = New List(Of HariLine)
+        hral = New List(Of HariLine)
+        khral = New List(Of HariLine)
 
         ' Y runs down from jl: beam i is centred at jl minus the running sum of spacings, with lsl
         ' holding its upper edge and rgl its lower. For example, jl = 10000, spacings {1000, 3000}

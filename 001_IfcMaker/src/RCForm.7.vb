@@ -79,7 +79,7 @@ Partial Public Class RCForm
         clkdpDep.Z = Clkz
 
         Dim defv As Double
-        defv = Vector3d.Distance(clkdp, clkdpDep)
+        defv = (clkdp - clkdpDep).Length
 
         ' In Pasting mode a whole part is picked. Otherwise a point is picked, and both its index
         ' and its part's index are written back.

@@ -208,7 +208,7 @@ namespace IfcConverter
             that_d = 99999.9;
             for (int i = 0; i < 3; i++)
             {
-                double dist = Vector3d.Distance(Item[near_itmi].face_p[near_pti * 3 + i], PickedItem[near_pli].CrossPoint);
+                double dist = (Item[near_itmi].face_p[near_pti * 3 + i] - PickedItem[near_pli].CrossPoint).Length;
                 if (dist < gosa)
                 {
                     if (dist < that_d)

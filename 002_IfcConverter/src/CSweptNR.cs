@@ -232,7 +232,7 @@ namespace IfcConverter
             w4.Clear();
 
             {
-                double lenv = Vector3d.Distance(ps, pe);
+                double lenv = (ps - pe).Length;
 
                 for (int nn = 0; nn < w3.Count; nn++)
                 {

@@ -21,7 +21,7 @@ class CalTool
 
         // Returns -1 when pa and pb coincide, because the ratio below divides by their distance;
         // pk is left untouched then.
-        dlt = Vector3d.Distance(pa, pb);
+        dlt = (pa - pb).Length;
         if (Math.Abs(dlt) < 1e-10)
         {
             return -1;
