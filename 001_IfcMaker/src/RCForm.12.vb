@@ -507,7 +507,7 @@ Partial Public Class RCForm
         MsgForm.Dispose()
     End Sub
 
-    Private Sub BtnKuiA_z_Click(sender As Object, e As EventArgs)
+    Private Sub BtnKuiA_z_Click(sender As Object, e As EventArgs) Handles BtnKuiA_z.Click
 
         Dim MsgForm As MessageBoxYNC
         Dim i, j As Integer
@@ -552,7 +552,7 @@ Partial Public Class RCForm
 
     End Sub
 
-    Private Sub BtnKuiPic_Click(sender As Object, e As EventArgs)
+    Private Sub BtnKuiPic_Click(sender As Object, e As EventArgs) Handles BtnKuiPic.Click
         If KuiDispSw Then
             ' A distance of 24 collapses the pile picture panel and 305 opens it; the button image
             ' swaps to match.

@@ -428,7 +428,7 @@ Partial Public Class RCForm
     ''' <summary>
     ''' Pushes the controls into RCData before validation, so the checks see the current input.
     ''' </summary>
-    Private Sub BtnModelView_Click(sender As Object, e As EventArgs)
+    Private Sub BtnModelView_Click(sender As Object, e As EventArgs) Handles BtnModelView.Click
         ControlToData_Sub()
 
         InputDataToModelData()
@@ -632,7 +632,7 @@ Partial Public Class RCForm
     ''' <summary>
     ''' Resets all input to defaults. The prior state is kept if DataUpdateCheck returns False.
     ''' </summary>
-    Private Sub FNewMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FNewMenuItem_Click(sender As Object, e As EventArgs) Handles FNewMenuItem.Click
         If (DataUpdateCheck() = False) Then
             Exit Sub
         End If
@@ -715,7 +715,7 @@ Partial Public Class RCForm
         End If
     End Sub
 
-    Private Sub FOpenASMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FOpenASMenuItem_Click(sender As Object, e As EventArgs) Handles FOpenASMenuItem.Click
         Dim checkOK As Boolean
         If (DataUpdateCheck() = False) Then
             Exit Sub

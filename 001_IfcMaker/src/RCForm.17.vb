@@ -471,11 +471,10 @@ Partial Public Class RCForm
     End Sub
 
     ''' <summary>
-    ''' No Handles clause, so this runs only when attached with AddHandler. ItemCheck fires before
-    ''' the check state changes, so NewValue carries the new state. e.Index is used directly as the
-    ''' Layer index, so the list order must match Layer.
+    ''' ItemCheck fires before the check state changes, so NewValue carries the new state. e.Index
+    ''' is used directly as the Layer index, so the list order must match Layer.
     ''' </summary>
-    Private Sub CheckedListBox1_ItemCheck(sender As Object, e As ItemCheckEventArgs)
+    Private Sub CheckedListBox1_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles CheckedListBox1.ItemCheck
         If CheckedListBox1.GetItemChecked(e.Index) = True Then
             PltParts.Layer(e.Index).Dispflag = e.NewValue
         Else

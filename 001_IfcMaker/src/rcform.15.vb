@@ -274,6 +274,7 @@ Partial Public Class RCForm
     End Sub
 
     Private Sub FExitMenuItem_Click(sender As Object, e As EventArgs) Handles FExitMenuItem.Click
+        If DataUpdateCheck() = False Then Exit Sub '変更がある場合は処理終了
         Me.Close()
     End Sub
 
@@ -495,6 +496,7 @@ Partial Public Class RCForm
             ProtectGlobalValue.g_VerCheckFlag = True
         End If
         HpUpdateChkMenuItem.Checked = ProtectGlobalValue.g_VerCheckFlag
+        SaveSetting("IfcMaker_RC", "Settings", "VerCheckFlag", ProtectGlobalValue.g_VerCheckFlag)
     End Sub
 #End Region
 End Class

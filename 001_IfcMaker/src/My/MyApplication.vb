@@ -29,7 +29,7 @@ Namespace My
             ' Read from the registry; "False" is used when the value was never saved. It is passed
             ' as the updater's command-line argument.
             g_VerCheckFlag = GetSetting("IfcMaker_RC", "Settings", "VerCheckFlag", "False")
-            Dim myProcess As Process = Process.Start(System.Windows.Forms.Application.StartupPath + "\AutoVerUp.exe ", g_VerCheckFlag)
+            Dim myProcess As Process = Process.Start(System.Windows.Forms.Application.StartupPath + "\AutoVerUp.exe", g_VerCheckFlag)
 
             Dim intExitCode As Integer
             Do While True
