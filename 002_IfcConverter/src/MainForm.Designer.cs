@@ -42,7 +42,7 @@ namespace IfcConverter
             this.progressBar2.Size = new System.Drawing.Size(456, 20);
             // label1: 結果
             this.label1.Location = new System.Drawing.Point(12, 153);
-            this.label1.Size = new System.Drawing.Size(350, 36);
+            this.label1.Size = new System.Drawing.Size(360, 60);
             this.button1.Enabled = false;
             this.button1.Location = new System.Drawing.Point(378, 155);
             this.button1.Size = new System.Drawing.Size(90, 28);
