@@ -93,6 +93,28 @@ namespace IfcConverter
         }
 
         /// <summary>
+        /// Volume and centroid of every part from its closed, outward-wound triangles in face_p:
+        /// the signed tetrahedra each triangle makes with the origin. Run after MakeFace.
+        /// </summary>
+        public void CalVolume()
+        {
+            for (int i = 0; i < Item.Count; i++)
+            {
+                List<Vector3d> f = Item[i].face_p;
+                double v = 0.0;
+                Vector3d g = Vector3d.Zero;
+                for (int j = 0; j + 2 < f.Count; j += 3)
+                {
+                    double t = Vector3d.Dot(f[j], Vector3d.Cross(f[j + 1], f[j + 2])) / 6.0;
+                    v += t;
+                    g += t * (f[j] + f[j + 1] + f[j + 2]) / 4.0;
+                }
+                Item[i].volume = v;
+                Item[i].centroid = g / v;
+            }
+        }
+
+        /// <summary>
         /// Returns the index of the visible part whose triangle is hit nearest la along the segment
         /// la-lb, or -1. Layers are looked up by layerNo-1, so layer numbers must be 1-based and
         /// match their position in the list.
