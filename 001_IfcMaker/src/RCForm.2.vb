@@ -20,7 +20,7 @@ Partial Public Class RCForm
     No = 1
 
     ' When no colour file is read, twelve default entries are built. Every layer below reads
-    ' rgb(No - 1), so a loaded file must give at least eleven entries.
+    ' rgb(No - 1) and the lower pile reads rgb(11), so a loaded file must give twelve entries.
     If FileIO.readColorXML(LColor) = False Then
       Dim lc = New LayerColor
       For ii As Integer = 0 To 11

@@ -18,7 +18,7 @@ Partial Public Class RCForm
             RCData.hr.hh.jo.hhb.jhpk.jk = ErrorType.None
         End If
 
-        If RCData.hr.hh.jo.hhb.jhrak.jp = 0 Or RCData.hr.hh.jo.hhb.jhpk.jra = 0 Then
+        If RCData.hr.hh.jo.hhb.jhrak.jp = 0 Or RCData.hr.hh.jo.hhb.jhrak.jra = 0 Then
             RCData.hr.hh.jo.hhb.jhrak.jk = ErrorType.RequiredInput
         Else
             RCData.hr.hh.jo.hhb.jhrak.jk = ErrorType.None

@@ -274,6 +274,7 @@ Partial Public Class RCForm
     End Sub
 
     Private Sub FExitMenuItem_Click(sender As Object, e As EventArgs) Handles FExitMenuItem.Click
+        If DataUpdateCheck() = False Then Exit Sub
         Me.Close()
     End Sub
 
