@@ -147,16 +147,22 @@ Public Class DataJobTests
     <Fact>
     Public Sub LayerColoursComeFromTheFileOrTheDefaults()
         Dim colours = Path.Combine(Application.StartupPath, "LayerColor.xml")
+        Dim lc As New Color_Root With {.lc = New LayerColor}
+        For i = 0 To 11
+            lc.lc.rgb.Add(New RGB With {.R = i, .G = 0, .B = 0})
+        Next
         For Each present In {True, False}
+            If present Then
+                Using fs = System.IO.File.Create(colours)
+                    Call New Xml.Serialization.XmlSerializer(GetType(Color_Root)).Serialize(fs, lc)
+                End Using
+            Else
+                System.IO.File.Delete(colours)
+            End If
             Dim f = NewForm()
-            If Not present Then System.IO.File.Move(colours, colours & ".off")
-            Try
-                f.createLayer()
-            Finally
-                If Not present Then System.IO.File.Move(colours & ".off", colours)
-            End Try
+            f.createLayer()
             Assert.Equal(12, f.LColor.lc.rgb.Count)
-            Assert.Equal(153, f.LColor.lc.rgb(11).R) : Assert.Equal(204, f.layerK.cR)
+            Assert.Equal(If(present, 10, 204), f.layerK.cR)
         Next
     End Sub
 
