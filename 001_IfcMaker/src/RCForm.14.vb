@@ -551,7 +551,7 @@ Partial Public Class RCForm
         PltParts.CalVolume()
 
         Dim p As New System.Diagnostics.ProcessStartInfo()
-        p.FileName = Application.StartupPath & "\IfcConverter.exe"
+        p.FileName = IO.Path.Combine(Application.StartupPath, "IfcConverter.exe")
 
         Dim ExeNamesBuf() As String
 
