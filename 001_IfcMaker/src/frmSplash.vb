@@ -7,5 +7,13 @@ Public Class frmSplash
     Private Sub frmSplash_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LblVersion.Text = "Ver. " & SystemVer
     End Sub
+
+    ''' <summary>
+    ''' 起動処理中はメッセージループが回っていないため、ここで描画を済ませる。
+    ''' </summary>
+    Public Overrides Sub Refresh()
+        MyBase.Refresh()
+        Application.DoEvents()
+    End Sub
 End Class
 End Namespace
