@@ -1,26 +1,43 @@
+Imports System.IO
 Imports System.Runtime.Serialization
 Imports OpenTK
 
 Public Class ExportTests
-    ' FileIO is a Friend module of the program.
-    Private Shared Sub Run(name As String, ParamArray args() As Object)
-        GetType(RCForm).Assembly.GetType("IfcMaker.FileIO").GetMethod(name).Invoke(Nothing, args)
-    End Sub
-
     <Fact>
-    Sub Export_WritesModelAndVolumeCsv()
-        Dim f = ModelTests.Build(0)
-        Dim pp = ModelTests.Parts(f)
-        Run("writeAS3DM", pp)
-        pp.SetLayerColor() : pp.MakeFace() : pp.CalVolume()
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "model_volume.csv")
-        Run("writeVolume", pp, path)
-        Dim sj = Text.Encoding.GetEncoding("shift_jis")
-        Dim csv = IO.File.ReadAllLines(Application.StartupPath & "\AS-3DModel.csv", sj)
-        Assert.Equal(1 + pp.Layer.Count + pp.Item.Count, csv.Length)
-        Dim vol = IO.File.ReadAllLines(path, sj)
-        Assert.Equal(pp.Layer.Count + 2, vol.Length)
-        Assert.Equal("合計," & pp.Item.Sum(Function(it) it.volume).ToString(Globalization.CultureInfo.InvariantCulture), vol.Last)
+    Sub IfcExport_WritesTheVolumeTableAndBothIfcFilesThroughTheConverter()
+        ' The export runs IfcConverter.exe from the exe's folder, here the test host's.
+        For Each n In {"IfcConverter.exe", "IFCsvr.dll", "OpenTK.dll", "OpenTK.dll.config"}
+            File.Copy(Path.Combine(TestUtil.Bin, n), Path.Combine(Application.StartupPath, n), True)
+        Next
+        ' The program cuts the output name at the first dot: a folder without one.
+        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ifcmaker-export-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim base = Path.Combine(dir, "pier")
+        File.Copy(Path.Combine(TestUtil.Bin, "pier.ifm"), base & ".ifm")
+        ' The converter stays open until its close button: end it once its last file is written.
+        Dim closer = Threading.Tasks.Task.Run(Sub()
+                                                  Dim until = Now.AddSeconds(60)
+                                                  Do Until File.Exists(base & "_Civil3D.ifc") OrElse Now > until : Threading.Thread.Sleep(100) : Loop
+                                                  Threading.Thread.Sleep(1000)
+                                                  For Each p In Diagnostics.Process.GetProcesses()
+                                                      Try
+                                                          Dim cmd = File.ReadAllText("/proc/" & p.Id & "/cmdline")
+                                                          If cmd.Contains("IfcConverter.exe") AndAlso cmd.Contains(base & Chr(0)) Then p.Kill()
+                                                      Catch ex As IOException
+                                                      End Try
+                                                  Next
+                                              End Sub)
+        Using f = TestUtil.Start()
+            TestUtil.Open(f, base & ".ifm")
+            Dim texts = TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "IFCdataMenuItem_Click", f, EventArgs.Empty), "はい")
+            closer.Wait()
+            Assert.Contains("評価版モード", texts) : Assert.Contains("IFCデータを", texts) : Assert.DoesNotContain("データが更新されています", texts)
+            Dim pp = ModelTests.Parts(f)
+            Dim total = pp.Item.Sum(Function(it) it.volume).ToString(Globalization.CultureInfo.InvariantCulture)
+            Assert.Equal("合計," & total, File.ReadLines(base & "_volume.csv", Text.Encoding.GetEncoding("shift_jis")).Last())
+            Assert.Equal(pp.Item.Count, File.ReadLines(base & ".ifc").Count(Function(l) l.Contains("=IFCBUILDINGELEMENTPROXY(")))
+            Assert.True(File.Exists(base & "_Civil3D.ifc"))
+        End Using
+        Directory.Delete(dir, True)
     End Sub
 
     <Fact>
@@ -32,7 +49,7 @@ Public Class ExportTests
         Dim sc As New CSweptC With {.ps = New Vector3d(1, 2, 3), .pe = New Vector3d(1, 2, -7), .D = 0.8, .Di = 0.76, .cirnum = 24, .angleed = 360, .layerNo = 1}
         Dim py As New CPyramid4 With {.layerNo = 1}
         pp.Item.AddRange({sw, pr, sc, py})
-        Run("writeAS3DM", pp)
+        FileIO.writeAS3DM(pp)
         Dim mf As IfcConverter.MainForm = FormatterServices.GetUninitializedObject(GetType(IfcConverter.MainForm))
         mf.PltParts = New AsPltParts
         mf.readAS3DM(mf.PltParts)

@@ -20,7 +20,7 @@ Public Class HelpTests
         Directory.CreateDirectory(f.appPath)
         Try
             ' Only line 7 names something that opens; a blank line gives the program's error message.
-            File.WriteAllLines(Path.Combine(f.appPath, "AutoVerUp.inf"), {"", "", "", "", "", "", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AutoVerUp.exe"), ""})
+            File.WriteAllLines(Path.Combine(f.appPath, "AutoVerUp.inf"), {"", "", "", "", "", "", Path.Combine(TestUtil.Bin, "AutoVerUp.exe"), ""})
             Assert.Equal("", TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "HpChangeLogMenuItem_Click", f, EventArgs.Empty)))
             File.WriteAllLines(Path.Combine(f.appPath, "AutoVerUp.inf"), {"", "", "", "", "", "", "", ""})
             Assert.Contains("OK", TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "HpChangeLogMenuItem_Click", f, EventArgs.Empty)))

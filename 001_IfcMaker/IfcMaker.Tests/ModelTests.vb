@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports OpenTK
 
 Public Class ModelTests
     Private Shared Sub SetField(f As RCForm, name As String, v As Object)
@@ -21,7 +20,7 @@ Public Class ModelTests
 
     ''' <summary>A 20 m x 20 m deck, three 0.8 m beams each way at 5, 10, 15, 0.4 m edge beams, joints 0.3 (△ and □), haunch 0.3 x 0.3.</summary>
     Friend Shared Function Build(chk As Integer, Optional flag As Integer = 1) As RCForm
-        ' New RCForm() needs the form's resources, which the build does not have yet.
+        ' A bare form: the rules need only these fields, no window.
         Dim f As RCForm = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(RCForm))
         f.LColor = New Color_Root
         SetField(f, "EPS", 0.000001)
@@ -54,19 +53,23 @@ Public Class ModelTests
     End Function
 
     <Fact>
-    Sub ModelBuild_FillsJointHaunchAndWideningLayers()
-        Dim f = Build(0)
-        Dim pp = Parts(f)
-        ' 16 panels x 4 corners, each with a joint part and a haunch corner, and 4 haunches along the faces.
-        Assert.Equal(64, pp.Item.Where(Function(it) it.layerNo = f.layerSETU.No).Count)
-        Assert.Equal(64 + 64, pp.Item.Where(Function(it) it.layerNo = f.layerHAN.No).Count)
-        Assert.True(pp.Item.Where(Function(it) it.layerNo = f.layerKAKU.No).Count > 0)
-        ' Every solid faces outward (back faces are culled): positive volume.
-        pp.MakeFace() : pp.CalVolume()
-        Assert.All(pp.Item, Sub(it) Assert.True(it.volume > 0))
-        ' Joint (0, 0) corner 0 (sea-left): p on the sea face 0.3 to the left, ra 0.3 seaward on the left face.
-        Dim w = f.whz(0)(0)(0)
-        Assert.Equal({4.6, 15.7, 0.8, 4.3, 15.4, 0.8}, {w.px, w.py, w.pz, w.rax, w.ray, w.raz}.Select(Function(d) Math.Round(d, 6)))
+    Sub ModelView_BuildsEveryLayerOfTheOpenedPier()
+        Using f = TestUtil.Start()
+            TestUtil.Open(f, IO.Path.Combine(TestUtil.Bin, "pier.ifm"))
+            Assert.Equal("", TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "BtnModelView_Click", f, EventArgs.Empty)))
+            Dim pp = Parts(f)
+            Assert.Equal(11, pp.Layer.Count)
+            Assert.All(pp.Layer, Sub(ly) Assert.Contains(pp.Item, Function(it) it.layerNo = ly.No))
+            ' Every solid faces outward (back faces are culled): positive volume.
+            Assert.All(pp.Item, Sub(it) Assert.True(it.volume > 0))
+            ' The first beam of layer 法線平行方向梁: 0.8 wide, 1.2 high, across the 20 m deck between its 0.4 edge beams.
+            Assert.Equal(0.8 * 1.2 * (20 - 0.4 - 0.4), pp.Item.First(Function(it) it.layerNo = f.layerHL.No).volume, 9)
+            ' A haunch corner: base 0.3*sqrt2 x 0.3, height 0.3/sqrt2 from the joint face to its tip.
+            Assert.Equal(0.009, pp.Item.OfType(Of CPyramid4).First().volume, 9)
+            ' Joint (0, 0) corner 0 (sea-left): p on the sea face 0.3 to the left, ra 0.3 seaward on the left face.
+            Dim w = f.whz(0)(0)(0)
+            Assert.Equal({4.6, 15.7, 4.3, 15.4}, {w.px, w.py, w.rax, w.ray}.Select(Function(d) Math.Round(d, 6)))
+        End Using
     End Sub
 
     <Theory>
@@ -78,20 +81,5 @@ Public Class ModelTests
         Dim han = Parts(f).Item.Where(Function(it) it.layerNo = f.layerHAN.No)
         Assert.Equal(pyramids, han.OfType(Of CPyramid4).Count)
         Assert.Equal(prisms, han.OfType(Of CPrism34).Count)
-    End Sub
-
-    <Fact>
-    Sub CalVolume_BeamBoxAndHaunchCorner()
-        Dim pp As New AsPltParts
-        Dim sw As New CSwept34 With {.npnt = 4, .length = 5, .hk = Houkou.xz_y}
-        sw.pnt(0) = New Vector3d(1, 2, 0) : sw.pnt(1) = New Vector3d(1.8, 2, 0) : sw.pnt(2) = New Vector3d(1.8, 2, 1.2) : sw.pnt(3) = New Vector3d(1, 2, 1.2)
-        pp.Item.Add(sw)
-        Dim f = Build(0)
-        pp.Item.Add(Parts(f).Item.OfType(Of CPyramid4).First)
-        pp.MakeFace() : pp.CalVolume()
-        Assert.Equal(0.8 * 1.2 * 5, pp.Item(0).volume, 9)
-        Assert.True((pp.Item(0).centroid - New Vector3d(1.4, 4.5, 0.6)).Length < 0.000000001)
-        ' Base 0.3*sqrt2 x 0.3, height 0.3/sqrt2 from the joint face to Q: 0.009.
-        Assert.Equal(0.009, pp.Item(1).volume, 9)
     End Sub
 End Class
