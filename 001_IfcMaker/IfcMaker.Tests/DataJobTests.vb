@@ -121,6 +121,9 @@ Public Class DataJobTests
                 f.TreeView1.SelectedNode = n
             Next
             Assert.Equal("", TestUtil.CloseDialogsDuring(Sub() f.DataUpdateCheck()))
+            Show(f, "拡幅部") : f.KkfGrid(0, 0).Value = "TypeA"
+            TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "BtnKkf_Click", f.BtnKkfB, EventArgs.Empty), "はい")
+            Assert.Equal(f.KkfGrid.AEC_CellBackColorNotEdit, f.KkfGrid(3, f.KkfGrid.RowCount - 1).Style.BackColor)
         End Using
     End Sub
 

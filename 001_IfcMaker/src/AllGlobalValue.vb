@@ -33,16 +33,12 @@ End Enum
 ''' </summary>
 Public Enum glCameraType
     Perspective = 0
-    Orthographic = 1
 End Enum
 
 ''' <summary>
 ''' マウス操作状態（10以上はピック）
 ''' </summary>
 Public Enum glMouseState
-    None = -1
-    Rotate = 0
-    Pan = 1
     Pasting = 11
 End Enum
 

@@ -34,6 +34,13 @@ Public Class GARDENIA_GRID
     ''' セル編集データの設定
     ''' </summary>
     Public Sub Set_GridofCellEditData()
+        ' 編集不可のセルは NotEdit の色、その他はグリッドの既定の色
+        For Each row As DataGridViewRow In Rows
+            For Each cell As DataGridViewCell In row.Cells
+                cell.Style.BackColor = If(cell.ReadOnly, AEC_CellBackColorNotEdit, Color.Empty)
+                cell.Style.ForeColor = If(cell.ReadOnly, AEC_CellForeColorNotEdit, Color.Empty)
+            Next
+        Next
     End Sub
 End Class
 

@@ -237,8 +237,8 @@ Partial Public Class RCForm
         End If
         For k As Integer = 3 To 4
             KkfGrid.Item(k, e.RowIndex).ReadOnly = (KkfGrid.Item(0, e.RowIndex).Value = "TypeA")
-            KkfGrid.Item(k, e.RowIndex).Style.BackColor = If(KkfGrid.Item(k, e.RowIndex).ReadOnly, KkfGrid.AEC_CellBackColorNotEdit, Color.Empty)
         Next
+        KkfGrid.Set_GridofCellEditData()
         If KkfGrid.CurrentCell IsNot Nothing AndAlso KkfGrid.CurrentCell.RowIndex = e.RowIndex Then
             KkfGrid_CellEnter(sender, e)
         End If

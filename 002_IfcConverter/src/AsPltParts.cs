@@ -93,7 +93,7 @@ namespace IfcConverter
         }
 
         /// <summary>
-        /// Volume and centroid of every part from its closed, outward-wound triangles in face_p:
+        /// Volume of every part from its closed, outward-wound triangles in face_p:
         /// the signed tetrahedra each triangle makes with the origin. Run after MakeFace.
         /// </summary>
         public void CalVolume()
@@ -102,15 +102,11 @@ namespace IfcConverter
             {
                 List<Vector3d> f = Item[i].face_p;
                 double v = 0.0;
-                Vector3d g = Vector3d.Zero;
                 for (int j = 0; j + 2 < f.Count; j += 3)
                 {
-                    double t = Vector3d.Dot(f[j], Vector3d.Cross(f[j + 1], f[j + 2])) / 6.0;
-                    v += t;
-                    g += t * (f[j] + f[j + 1] + f[j + 2]) / 4.0;
+                    v += Vector3d.Dot(f[j], Vector3d.Cross(f[j + 1], f[j + 2])) / 6.0;
                 }
                 Item[i].volume = v;
-                Item[i].centroid = g / v;
             }
         }
 

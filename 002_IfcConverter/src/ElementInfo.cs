@@ -27,9 +27,8 @@ namespace IfcConverter
         public List<Vector3d> face_p;
         public List<Vector3d> face_v;
 
-        // Volume and centroid from the closed faces, set by AsPltParts.CalVolume.
+        // Volume from the closed faces, set by AsPltParts.CalVolume.
         public double volume;
-        public Vector3d centroid;
 
         public ElementInfo()
         {
