@@ -41,6 +41,7 @@ Public Class GARDENIA_GRID
                 cell.Style.ForeColor = If(cell.ReadOnly, AEC_CellForeColorNotEdit, Color.Empty)
             Next
         Next
+        Invalidate()
     End Sub
 End Class
 
