@@ -177,12 +177,12 @@ namespace IfcConverter
             }
             else
             {
-                // The square cap is listed in the order 0,3,2,1, opposite to the triangle split
-                // above, so it runs the other way round.
+                // The square cap is listed in the order 0,1,2,3, the same way round as the
+                // triangle split above.
                 face_p34.Add(new Vector3d(pnt[0]));
-                face_p34.Add(new Vector3d(pnt[3]));
-                face_p34.Add(new Vector3d(pnt[2]));
                 face_p34.Add(new Vector3d(pnt[1]));
+                face_p34.Add(new Vector3d(pnt[2]));
+                face_p34.Add(new Vector3d(pnt[3]));
                 for (int i = 0; i < mpnt; i++)
                 {
                     use_p34.Add(mpnt);

@@ -158,7 +158,8 @@ namespace IfcConverter
                 face_p.Add(new Vector3d(ce[i + 1]));
             }
 
-            for (int i = 0; i < cirnum; i++)
+            // A solid rod (Di of zero) has no inner wall.
+            for (int i = 0; i < cirnum && Di > 0.00001; i++)
             {
                 face_p.Add(new Vector3d(ds[i]));
                 face_p.Add(new Vector3d(de[i]));

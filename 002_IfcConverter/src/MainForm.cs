@@ -445,15 +445,14 @@ namespace IfcConverter
                             line = sr.ReadLine();
                             items = line.Split(',');
                             int nj = Convert.ToInt32(items[0]);
-                            // BREP coordinates are not divided by LengthUnit, unlike every other
-                            // item, so they stay in file units. The bound nj*3-1 still reads every
-                            // vertex: with nj = 4, j runs 1, 4, 7, 10 and the last vertex uses
-                            // fields 10 to 12.
+                            // BREP coordinates are divided by LengthUnit like every other item.
+                            // The bound nj*3-1 still reads every vertex: with nj = 4, j runs 1, 4,
+                            // 7, 10 and the last vertex uses fields 10 to 12.
                             for (int j = 1; j < (nj * 3 - 1); j += 3)
                             {
-                                sw.face[i].Add(new Vector3d(Convert.ToDouble(items[j]),
-                                    Convert.ToDouble(items[j + 1]),
-                                    Convert.ToDouble(items[j + 2])));
+                                sw.face[i].Add(new Vector3d(Convert.ToDouble(items[j]) / PltParts.LengthUnit,
+                                    Convert.ToDouble(items[j + 1]) / PltParts.LengthUnit,
+                                    Convert.ToDouble(items[j + 2]) / PltParts.LengthUnit));
                             }
                         }
                         PltParts.Item.Add(sw);
