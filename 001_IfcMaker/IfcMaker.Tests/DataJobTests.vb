@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 
 ''' <summary>
 ''' The data jobs: save/open, import, New, recent files, change detection and Exit, and the rules
@@ -133,7 +134,46 @@ Public Class DataJobTests
         Using f = TestUtil.Start()
             Dim data = f.RCData, odata = f.OData
             Assert.Contains("読み込むことができませんでした", TestUtil.Open(f, Path.Combine(dir, "other.ifm")))
-            Assert.Same(data, f.RCData) : Assert.Same(odata, f.OData)
+            Assert.Same(data, f.RCData) : Assert.Same(odata, f.OData) : Assert.Equal("", f.fileName)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsksForANewNameInsteadOfWritingOverAnIfmd()
+        Dim ifmd = Path.Combine(Directory.CreateDirectory(Path.Combine(dir, "as.v1")).FullName, "pier.ifmd")
+        File.WriteAllText(ifmd, "<AS_Root />")
+        Using f = TestUtil.Start()
+            f.fileName = ifmd
+            TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "FSaveMenuItem_Click", f, EventArgs.Empty))
+            Assert.Equal("<AS_Root />", File.ReadAllText(ifmd))
+            f.TxtAllL.Text = "31.500"
+            TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "FNewMenuItem_Click", f, EventArgs.Empty), "はい")
+            Assert.Equal("<AS_Root />", File.ReadAllText(ifmd))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new row of beams gets one joint, widening and pile count a column, and a changed pile
+    ''' count adds or drops piles at its own position only, keeping the others' data.
+    ''' </summary>
+    <Fact>
+    Public Sub CountsResizeTheTablesAndTheirOwnPilesOnly()
+        Using f = TestUtil.Start()
+            f.TxtcntHariB.Text = "3"
+            Show(f, "杭諸元")
+            For Each table In {"Stg", "Kkf", "KuiN"}
+                Dim rows As IList = GetType(RCForm).GetField(table, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                Assert.Equal(2, CType(rows(2), IList).Count)
+            Next
+            f.KuiAGrid(5, 5).Value = "900.0"
+            Show(f, "杭本数") : f.KuiNGrid(2, 1).Value = "3" : f.KuiNGrid(0, 0).Value = "0"
+            Show(f, "杭諸元")
+            Assert.Equal({"A-2", "B-1", "B-2", "C-1", "C-2", "C-2", "C-2"}, f.KuiAGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.HeaderCell.Value))
+            Assert.Equal("900.0", f.KuiAGrid(5, 4).Value)
+            Show(f, "杭本数") : f.KuiNGrid(2, 1).Value = "0"
+            Show(f, "杭諸元") : Assert.Equal(4, f.KuiAGrid.RowCount)
+            Show(f, "杭本数") : f.KuiNGrid(2, 1).Value = "1"
+            Show(f, "杭諸元") : Assert.Equal("C-2", f.KuiAGrid.Rows(4).HeaderCell.Value)
         End Using
     End Sub
 

@@ -9,8 +9,9 @@ Public Class ExportTests
         For Each n In {"IfcConverter.exe", "IFCsvr.dll", "OpenTK.dll", "OpenTK.dll.config"}
             File.Copy(Path.Combine(TestUtil.Bin, n), Path.Combine(Application.StartupPath, n), True)
         Next
-        ' The program cuts the output name at the first dot: a folder without one.
-        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ifcmaker-export-" & Guid.NewGuid().ToString("N"))).FullName
+        ' A dot in the folder name stays in the output path.
+        Dim id = Guid.NewGuid().ToString("N")
+        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ifcmaker-export-" & id & ".v1")).FullName
         Dim base = Path.Combine(dir, "pier")
         File.Copy(Path.Combine(TestUtil.Bin, "pier.ifm"), base & ".ifm")
         ' The converter stays open until its close button: end it once its last file is written.
@@ -21,7 +22,7 @@ Public Class ExportTests
                                                   For Each p In Diagnostics.Process.GetProcesses()
                                                       Try
                                                           Dim cmd = File.ReadAllText("/proc/" & p.Id & "/cmdline")
-                                                          If cmd.Contains("IfcConverter.exe") AndAlso cmd.Contains(base & Chr(0)) Then p.Kill()
+                                                          If cmd.Contains("IfcConverter.exe") AndAlso cmd.Contains(id) Then p.Kill()
                                                       Catch ex As IOException
                                                       End Try
                                                   Next

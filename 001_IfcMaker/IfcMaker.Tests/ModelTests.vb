@@ -72,6 +72,16 @@ Public Class ModelTests
         End Using
     End Sub
 
+    ''' <summary>A click maps back through the inverse matrices with the division by w, also on the plane z = 0.</summary>
+    <Fact>
+    Sub Unproject_DividesByW()
+        Dim f As RCForm = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(RCForm))
+        Dim scale() As Double = {2, 0, 0, 0, 0, 2, 0, 0, 0, 0, 2, 0, 0, 0, 0, 1}
+        Dim args() As Object = {800.0, 300.0, 0.5, scale, scale, New Integer() {0, 0, 800, 600}, 0.0, 0.0, 0.0}
+        Assert.Equal(1, TestUtil.CallPrivate(f, "OpenTK_GluUnProject", args))
+        Assert.Equal({0.25, 0.0, 0.0}, {args(6), args(7), args(8)})
+    End Sub
+
     <Theory>
     <InlineData(0, 1, 64, 32)>
     <InlineData(1, 1, 0, 96)>

@@ -459,7 +459,7 @@ Module CalTool
                     ' 
                     If k = 0 Then
                         k = 0
-                        For is2 = 0 To CInt(is2 < np - 1)
+                        For is2 = 0 To np - 1
                             If is2 = kstk1 Or is2 = kstk2 Or is2 = kstk3 Then Continue For
                             '
                             '  (B-2) ;
@@ -579,7 +579,7 @@ Module CalTool
     ''' counterclockwise, folded into [0, 2π). It returns 1 with zero when kstk1 coincides with
     ''' either of the other points.
     ''' </summary>
-    Private Function jrkaku(kstk1 As Integer, kstk2 As Integer, kstk3 As Integer, kx() As Double, ky() As Double, kgdx As Double) As Integer
+    Private Function jrkaku(kstk1 As Integer, kstk2 As Integer, kstk3 As Integer, kx() As Double, ky() As Double, ByRef kgdx As Double) As Integer
         Dim x1, y1, x2, y2, x3, y3 As Double
         x1 = kx(kstk1)
         y1 = ky(kstk1)
@@ -1118,7 +1118,7 @@ Module CalTool
         Dim ret As String = ""
         ' n is 1-based: 1 gives "A", 27 gives "AA" and 28 gives "AB". At most two letters are
         ' produced.
-        n1 = n \ 26
+        n1 = (n - 1) \ 26
         n2 = (n - 1) Mod 26 + 1
         If n1 <> 0 Then
             ret = String.Format("{0:c}{1:c}", Chr(64 + n1), Chr(64 + n2))

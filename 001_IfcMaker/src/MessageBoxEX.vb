@@ -16,9 +16,9 @@ Public Class MessageBoxEX
         Me.Text = message1
         Label1.Text = message2
         ' Capping the auto-sized label makes long text wrap; with the 960 maximum the label is
-        ' held to 960 - 70 = 890.
+        ' held to 960 - 70 = 890, and to the height that leaves the button inside the form.
         If Label1.Width + spaceX * 2 >= MaximumSize.Width Then
-            Label1.MaximumSize = New Size(MaximumSize.Width - spaceX * 2, MaximumSize.Height)
+            Label1.MaximumSize = New Size(MaximumSize.Width - spaceX * 2, MaximumSize.Height - (Height - ClientSize.Height) - Button1.Height - spaceYU * 2 - 10)
 
         End If
         'change form size to label size

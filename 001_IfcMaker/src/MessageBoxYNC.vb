@@ -18,8 +18,8 @@ Public Class MessageBoxYNC
 
         Me.Text = message1
         Label1.Text = message2
-        ' Each character is measured alone in the auto-sized label; a line break follows once the
-        ' running width reaches 890.
+        ' Each character is measured alone in the auto-sized label; a line break follows the
+        ' character with which the running width reaches 890.
         If Label1.Width + spaceX * 2 >= MaximumSize.Width Then
             Dim flag As Integer = 0
             Dim wrapped As String = ""
@@ -29,7 +29,7 @@ Public Class MessageBoxYNC
                 flag = flag + (Label1.Width - Label1.Margin.Left - Label1.Margin.Right)
                 If flag >= MaximumSize.Width - spaceX * 2 Then
                     wrapped = wrapped + vbNewLine
-                    flag = Label1.Width - Label1.Margin.Left - Label1.Margin.Right
+                    flag = 0
                 End If
                 ' A line feed already in the message starts a fresh line, so the running width
                 ' restarts at zero.
@@ -40,6 +40,8 @@ Public Class MessageBoxYNC
             ' Needed because the measuring loop left only the last character in the label.
             Label1.Text = wrapped
         End If
+        ' The label is held to the height that leaves the buttons inside the largest form.
+        Label1.MaximumSize = New Size(0, MaximumSize.Height - (Height - ClientSize.Height) - Button1.Height - spaceYU * 2 - 10)
         'change form size to label size
         Me.ClientSize = New Size(Label1.Width + spaceX * 2, Label1.Height + Button1.Height + spaceYU * 2 + 10)
         Label1.Location = New Point((ClientSize.Width - Label1.Width) / 2, spaceYU)

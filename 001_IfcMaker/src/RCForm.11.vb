@@ -93,7 +93,7 @@ Partial Public Class RCForm
             Next
         Else
             For i = newHariBcnt To cntHariB - 1
-                For j = 0 To cntHariL - 1
+                For j = Stg(i).Count To cntHariL - 1
                     Stg(i).Add(New SetsugoInfo)
                 Next
             Next
@@ -126,7 +126,7 @@ Partial Public Class RCForm
             Next
         Else
             For i = newHariBcnt To cntHariB - 1
-                For j = 0 To cntHariL - 1
+                For j = Kkf(i).Count To cntHariL - 1
                     Kkf(i).Add(New KakufukuInfo)
                 Next
             Next
@@ -167,7 +167,7 @@ Partial Public Class RCForm
             cntHariChangeFlag = True
         Else
             For i = newHariBcnt To cntHariB - 1
-                For j = 0 To cntHariL - 1
+                For j = KuiN(i).Count To cntHariL - 1
                     KuiN(i).Add(1)
                 Next
             Next

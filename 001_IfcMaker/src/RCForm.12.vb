@@ -329,6 +329,8 @@ Partial Public Class RCForm
 
             Else
                 '杭基礎も含めてその後の杭基礎はKuiNの数値にKuiAをあわせる
+                ' KuiA is first rebuilt in position order at the old counts (KuiNCopy); the loops
+                ' below then insert or remove the piles of each changed count.
 
                 cntAllKui = 0
 
@@ -341,12 +343,12 @@ Partial Public Class RCForm
 
                 For i = 0 To cntHariB - 1
                     For j = 0 To cntHariL - 1
-                        For k = 0 To KuiN(i)(j) - 1
+                        For k = 0 To KuiNCopy(i)(j) - 1
                             Dim bFound As Boolean = False
                             ' The first old pile found at the same position is copied and taken
                             ' out of KuiTmp, so the next pile at that position picks up the next
                             ' old one. Existing pile data stays in its old order, and old piles
-                            ' beyond the new count are dropped.
+                            ' beyond the old count are dropped.
                             For cell_k = 0 To KuiTmp.Count - 1
                                 If KuiTmp(cell_k).Bno = i And KuiTmp(cell_k).Lno = j Then
                                     KuiA.Add(New KuiInfo(KuiTmp(cell_k)))
@@ -355,7 +357,7 @@ Partial Public Class RCForm
                                     Exit For
                                 End If
                             Next
-                            ' A new position, or one with more piles than before, gets a fresh
+                            ' A new position, or one with fewer old piles than its old count, gets a fresh
                             ' KuiInfo.
                             If bFound = False Then
                                 KuiA.Add(New KuiInfo(i, j))
@@ -370,7 +372,8 @@ Partial Public Class RCForm
 
                         If KuiN(p)(q) > KuiNCopy(p)(q) Then
                             '杭数が増えたときの処理
-                            ExcelCellk = -1
+                            ' With no pile after the position, the new ones go to the end.
+                            ExcelCellk = KuiA.Count
                             If KuiNCopy(p)(q) = 0 Then
                                 '梁位置上の杭が0本で杭数が増えた場合は、位置順で次にくる杭の前に挿入
                                 r = -1
@@ -404,7 +407,7 @@ Partial Public Class RCForm
 
                         ElseIf KuiN(p)(q) < KuiNCopy(p)(q) Then
                             '杭数が減ったときの処理　後ろから消える
-                            ExcelCellk = -1
+                            ExcelCellk = KuiA.Count
                             For i = 0 To KuiA.Count - 1
                                 If KuiA(i).Bno = p And KuiA(i).Lno = q Then
                                     ExcelCellk = i

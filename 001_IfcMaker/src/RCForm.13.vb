@@ -174,6 +174,7 @@ Partial Public Class RCForm
         If OData.rck Is Nothing Then
             MsBx = New MessageBoxEX("ファイルエラー", "RC横桟橋以外の形状データが読み込まれました。" + System.Environment.NewLine + "別の画面を表示します。")
             MsBx.ShowDialog()
+            MsBx.Dispose()
             Exit Sub
         End If
 

@@ -570,14 +570,15 @@ Partial Public Class RCForm
             p.Arguments = """RC横桟橋"" " & """" & Application.StartupPath & "\" & "無題" & """ " & """" & startX.ToString & """ " & """" & startY.ToString & """"
             msgbuf = "IFCデータを「" & Application.StartupPath & "\" & "無題.ifc」に出力します。" & vbCrLf & "保存先を変更せずに出力しますか。"
         Else
-            ' The output path is the text before the first dot. For example "C:\data\pier.ifm"
-            ' gives "C:\data\pier" and the table "C:\data\pier_volume.csv".
-            ExeNamesBuf = fileName.Split(".")
+            ' The output path is the data file's path without its extension. For example
+            ' "C:\data\pier.ifm" gives "C:\data\pier" and the table "C:\data\pier_volume.csv".
+            ExeNamesBuf = {IO.Path.ChangeExtension(fileName, Nothing)}
             p.Arguments = """RC横桟橋"" " & """" & ExeNamesBuf(0) & """ " & """" & startX.ToString & """ " & """" & startY.ToString & """"
             msgbuf = "IFCデータを「" & ExeNamesBuf(0) & ".ifc」に出力します。" & vbCrLf & "保存先を変更せずに出力しますか。"
         End If
         tdialog = New MessageBoxYNC("保存確認", msgbuf, 0)
         tdialog.ShowDialog()
+        tdialog.Dispose()
         ' A result of 0 keeps the proposed path and 1 asks for a new one. Any other value cancels
         ' without running the converter.
         If (tdialog.result = 0) Then
@@ -585,7 +586,7 @@ Partial Public Class RCForm
             If (fileName = "") Then
                 writeVolume(PltParts, Application.StartupPath & "\" & "無題" & "_volume.csv")
             Else
-                ExeNamesBuf = fileName.Split(".")
+                ExeNamesBuf = {IO.Path.ChangeExtension(fileName, Nothing)}
                 writeVolume(PltParts, ExeNamesBuf(0) & "_volume.csv")
             End If
         ElseIf (tdialog.result = 1) Then
@@ -597,7 +598,7 @@ Partial Public Class RCForm
                 ' Only the last path segment is kept as the suggested name, with its extension
                 ' replaced by .ifc.
                 FileNames = fileName.Split("\")
-                ExeNamesBuf = FileNames(FileNames.Length - 1).Split(".")
+                ExeNamesBuf = {IO.Path.ChangeExtension(FileNames(FileNames.Length - 1), Nothing)}
                 SaveFileDialog1.FileName = ExeNamesBuf(0) & ".ifc"
                 SaveFileDialog1.InitialDirectory = dataPath
             End If
@@ -610,7 +611,7 @@ Partial Public Class RCForm
             If (SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 ' The chosen path replaces the converter argument, so the IFC file and the volume
                 ' table share one base name.
-                ExeNamesBuf = SaveFileDialog1.FileName.Split(".")
+                ExeNamesBuf = {IO.Path.ChangeExtension(SaveFileDialog1.FileName, Nothing)}
                 p.Arguments = """RC横桟橋"" " & """" & ExeNamesBuf(0) & """ " & """" & startX.ToString & """ " & """" & startY.ToString & """"
                 'IFCファイル出力(体積出力も同様)
                 writeVolume(PltParts, ExeNamesBuf(0) & "_volume.csv")
@@ -622,11 +623,11 @@ Partial Public Class RCForm
             'IFC出力キャンセル
             Exit Sub
         End If
-        tdialog.Dispose()
         ' WaitForExit blocks the form until the converter process ends.
         Dim ps As System.Diagnostics.Process = System.Diagnostics.Process.Start(p)
         '終了を待ち合わせる
         ps.WaitForExit()
+        ps.Dispose()
     End Sub
 
     ''' <summary>
@@ -685,11 +686,10 @@ Partial Public Class RCForm
         Else
             Dim file As String = OpenFileDialog1.FileName
             Dim Names() As String
-            fileName = OpenFileDialog1.FileName
-            ' fileName is already set at this point and is not restored if the read fails.
             checkOK = readXML(file, RCData)
 
             If (checkOK = True) Then
+                fileName = OpenFileDialog1.FileName
                 ModelDataToInputData()
                 UpdateFileMenu(file)
                 Tab_No = -1
@@ -735,11 +735,11 @@ Partial Public Class RCForm
         Else
             Dim file As String = OpenFileDialog1.FileName
             Dim Names() As String
-            fileName = OpenFileDialog1.FileName
             ' An .ifmd file is read into OData, not RCData. SystemDataToModelData must run before
             ' ModelDataToInputData, which reads only RCData.
             checkOK = readXMLO(file, OData)
             If (checkOK = True) Then
+                fileName = OpenFileDialog1.FileName
                 SystemDataToModelData()
                 ModelDataToInputData()
                 ' Runs after the form fields are filled, since it is the last step of this import.

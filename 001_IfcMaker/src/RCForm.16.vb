@@ -287,7 +287,7 @@ Partial Public Class RCForm
                     End If
                 Else
                     For cntj As Integer = 0 To cntHariL - 1
-                        If Kkf(cnti)(0).Tp = 0 Then
+                        If Kkf(cnti)(cntj).Tp = 0 Then
                             If Kkf(cnti)(cntj).Ba < 0 Then
                                 strErrorMess2.Add("拡幅部-" & CalTool.n2column(cnti + 1) & "-" & (cntj + 1).ToString & "-a")
                             End If

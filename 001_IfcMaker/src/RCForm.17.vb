@@ -303,8 +303,8 @@ Partial Public Class RCForm
 
         ' Origin axes 3 units long: X red, Y green, Z blue.
         GL.Disable(EnableCap.Lighting)
-        GL.Begin(BeginMode.Lines)
         GL.LineWidth(10)
+        GL.Begin(BeginMode.Lines)
         GL.Color3(1.0, 0.0, 0.0)
         GL.Vertex3(0, 0, 0)
         GL.Vertex3(3, 0, 0)

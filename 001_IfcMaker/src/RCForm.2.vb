@@ -355,14 +355,14 @@ Partial Public Class RCForm
         hz = New HZahyou()
         Dim sgx As Double
         Dim egx As Double
-        sgx = hpl3D(ii).tlsl(jj).x1
+        sgx = khpl3D(ii).tlsl(jj).x1
         ' A start at x = 0 moves to the lgx crossing with khral3D(0). An end at jw moves to the
         ' lsx crossing with khral3D(1).
         If Math.Abs(sgx - 0) < EPS Then
           CalTool.han_ktn(khpl3D(ii), khral3D(0), hz)
           sgx = hz.lgx
         End If
-        egx = hpl3D(ii).tlsl(jj).x2
+        egx = khpl3D(ii).tlsl(jj).x2
         If Math.Abs(egx - RCData.rck.jw) < EPS Then
           CalTool.han_ktn(khpl3D(ii), khral3D(1), hz)
           egx = hz.lsx

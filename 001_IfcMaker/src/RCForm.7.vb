@@ -300,9 +300,9 @@ Partial Public Class RCForm
         Dim light0 As Vector3d
         light0 = Vector3d.Transform((p0 - targetPos), tr0)
 
-        lightPos0(0) = light0.X + targetPos.X
-        lightPos0(1) = light0.Y + targetPos.Y
-        lightPos0(2) = light0.Z + targetPos.Z
+        lightPos0(0) = light0.X
+        lightPos0(1) = light0.Y
+        lightPos0(2) = light0.Z
         ' A w of 0 makes OpenGL treat the position as a direction, so this is a directional light.
         lightPos0(3) = 0
 
@@ -331,9 +331,9 @@ Partial Public Class RCForm
         Dim light1 As Vector3d
         light1 = Vector3d.Transform((p1 - targetPos), tr1)
 
-        lightPos1(0) = light1.X + targetPos.X
-        lightPos1(1) = light1.Y + targetPos.Y
-        lightPos1(2) = light1.Z + targetPos.Z
+        lightPos1(0) = light1.X
+        lightPos1(1) = light1.Y
+        lightPos1(2) = light1.Z
         lightPos1(3) = 0
     End Sub
     Private Function OpenTK_GluProject(objx As Double, objy As Double, objz As Double, modelview() As Double, projection() As Double, viewport() As Integer, ByRef winp() As Double) As Integer
@@ -395,7 +395,7 @@ Partial Public Class RCForm
         vin.W = 1.0
 
         OpenTK_MultiplyMatrix4x4ByVector4(vout, matInv, vin)
-        If (Math.Abs(vout.Z) < 0.00001) Then
+        If (Math.Abs(vout.W) < 0.00001) Then
             Return 0
         End If
 

@@ -29,11 +29,11 @@ Partial Public Class RCForm
             UpdateFileMenu(fileName)
         Else
             'データフォルダ,拡張子等の変更が必要
-            Dim fn() As String = fileName.Split(CChar("."))
-            ' Splits on "." so fn(1) is the text after the first dot. "C:\data\pier.ifmd" gives
-            ' "ifmd". Such files are never overwritten; the user must pick a new .ifm name
+            Dim fn() As String = {IO.Path.ChangeExtension(fileName, Nothing), IO.Path.GetExtension(fileName)}
+            ' fn(0) is the path without its extension and fn(1) the extension. "C:\data\pier.ifmd"
+            ' gives ".ifmd". Such files are never overwritten; the user must pick a new .ifm name
             ' instead.
-            If fn(1) = "ifmd" Then
+            If fn(1) = ".ifmd" Then
                 Dim ftmp() As String = fn(0).Split(CChar("\"))
                 ' "C:\data\pier" gives "pier.ifm".
                 SaveFileDialog1.FileName = ftmp(ftmp.Length - 1) & ".ifm"
@@ -104,7 +104,6 @@ Partial Public Class RCForm
         If sender Is FRecentMenuItem3 Then tmpFileName = FRecentMenuItem3.Text
         If sender Is FRecentMenuItem4 Then tmpFileName = FRecentMenuItem4.Text
         If sender Is FRecentMenuItem5 Then tmpFileName = FRecentMenuItem5.Text
-        fileName = tmpFileName
 
         If ReadXML(tmpFileName, RCData) = True Then
             ModelDataToInputData()
@@ -146,6 +145,7 @@ Partial Public Class RCForm
 
             End If
         End If
+        fileName = tmpFileName
 
         ' Closes any error window left over from the previous data.
         If Not errorMB Is Nothing Then
@@ -313,8 +313,8 @@ Partial Public Class RCForm
                         Exit Function
                     End If
                 Else
-                    Dim fn() As String = fileName.Split(CChar("."))
-                    If fn(1) = "ifmd" Then
+                    Dim fn() As String = {IO.Path.ChangeExtension(fileName, Nothing), IO.Path.GetExtension(fileName)}
+                    If fn(1) = ".ifmd" Then
                         Dim ftmp() As String = fn(0).Split(CChar("\"))
                         SaveFileDialog1.FileName = ftmp(ftmp.Length - 1) & ".ifm"
                         SaveFileDialog1.InitialDirectory = dataPath

@@ -42,9 +42,10 @@ Namespace My
                             Exit Do
 
                         Case 259
+                            Exit Do
 
                         ' Exit code 3 from the updater ends this application at once; 0 and any
-                        ' other code (except 259) continue startup.
+                        ' other code continue startup.
                         Case 3
                             End
 
