@@ -245,13 +245,12 @@ class CalTool
     public static int jrtrng(double[] x, double[] y, int np, int[] s1, int[] s2, int[] s3, int ns)
     {
         int i, j;
-        int i1 = 0, i2 = 1, i3 = 2, jp1;
+        int i1 = 0, i2 = 1, i3 = 2;
         int[] lp;
-        int newlp;
         int jgetpn;
         int ito = 0, jto = 1, nto = 2;
         double pn, pnx, ang;
-        double pnmin3, pnmax3;
+        double pnmax3;
         lp = new int[np];
 
         for (i = 0; i < np; i++)
