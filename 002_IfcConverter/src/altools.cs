@@ -478,9 +478,9 @@ namespace IfcConverter
             OpenTK.Vector3d[] w_pnt2 = new OpenTK.Vector3d[npnt];
             // pnt3 is the extrusion direction Z2 passed through the same mapping; for xy_z it
             // works out to (0, 0, 1), so the far cap sits length above the base along world Z.
-            pnt3.X = (double)(Z2.X * Y.X + Z2.Y * Z.X + Z2.Z * X.X);
-            pnt3.Y = (double)(Z2.X * Y.Y + Z2.Y * Z.Y + Z2.Z * X.Y);
-            pnt3.Z = (double)(Z2.X * Y.Z + Z2.Y * Z.Z + Z2.Z * X.Z);
+            pnt3.X = Z2.X * Y.X + Z2.Y * Z.X + Z2.Z * X.X;
+            pnt3.Y = Z2.X * Y.Y + Z2.Y * Z.Y + Z2.Z * X.Y;
+            pnt3.Z = Z2.X * Y.Z + Z2.Y * Z.Z + Z2.Z * X.Z;
             for (i = 0; i < npnt; i++)
             {
                 w_pnt2[i].X = w_pnt[i].X + pnt3.X * length;
