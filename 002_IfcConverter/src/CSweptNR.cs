@@ -193,8 +193,7 @@ namespace IfcConverter
                         a = a * Math.PI / 180.0;
                         x = ele[mm].gp.X + ele[mm].fai * 0.5 * Math.Cos(a);
                         y = ele[mm].gp.Y + ele[mm].fai * 0.5 * Math.Sin(a);
-                        Vector3d aa = new Vector3d(x, y, 0.0);
-                        pl.Add(aa);
+                        pl.Add(new Vector3d(x, y, 0.0));
                     }
 
                 }
@@ -222,9 +221,8 @@ namespace IfcConverter
                 x = axisX.X * (pl[nn].X - this.pfg.X) + axisY.X * (pl[nn].Y - this.pfg.Y) + axisZ.X * (pl[nn].Z - this.pfg.Z) + ps.X;
                 y = axisX.Y * (pl[nn].X - this.pfg.X) + axisY.Y * (pl[nn].Y - this.pfg.Y) + axisZ.Y * (pl[nn].Z - this.pfg.Z) + ps.Y;
                 z = axisX.Z * (pl[nn].X - this.pfg.X) + axisY.Z * (pl[nn].Y - this.pfg.Y) + axisZ.Z * (pl[nn].Z - this.pfg.Z) + ps.Z;
-                Vector3d a3 = new Vector3d(x, y, z);
 
-                w3.Add(a3);
+                w3.Add(new Vector3d(x, y, z));
 
             }
 
@@ -242,8 +240,7 @@ namespace IfcConverter
                     x = w3[nn].X + axisZ.X * lenv;
                     y = w3[nn].Y + axisZ.Y * lenv;
                     z = w3[nn].Z + axisZ.Z * lenv;
-                    Vector3d a3 = new Vector3d(x, y, z);
-                    w4.Add(a3);
+                    w4.Add(new Vector3d(x, y, z));
 
                 }
                 
