@@ -282,75 +282,75 @@ namespace IfcConverter
                     //PRISM3,4
                     else if ((items[0].ToUpper() == "PRISM3") || (items[0].ToUpper() == "PRISM4"))
                     {
-                        CPrism34 swept = new CPrism34();
+                        CPrism34 prism = new CPrism34();
                         // A PRISM3 row has 6 points (two triangles) and a PRISM4 row has 8 (two
                         // quads); mpnt is the number of corners in each end face.
                         if (items[0].ToUpper() == "PRISM3")
                         {
-                            swept.npnt = 6;
-                            swept.mpnt = 3;
+                            prism.npnt = 6;
+                            prism.mpnt = 3;
                         }
                         else
                         {
-                            swept.npnt = 8;
-                            swept.mpnt = 4;
+                            prism.npnt = 8;
+                            prism.mpnt = 4;
                         }
 
                         int ln = 1;
-                        for (int j = 0; j < swept.npnt; j++)
+                        for (int j = 0; j < prism.npnt; j++)
                         {
-                            swept.pnt[j].X = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
-                            swept.pnt[j].Y = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
-                            swept.pnt[j].Z = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            prism.pnt[j].X = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            prism.pnt[j].Y = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            prism.pnt[j].Z = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
                         }
-                        swept.layerNo = Convert.ToInt32(items[ln++]);
-                        swept.cR = Convert.ToInt32(items[ln++]);
-                        swept.cG = Convert.ToInt32(items[ln++]);
-                        swept.cB = Convert.ToInt32(items[ln++]);
-                        swept.cA = Convert.ToDouble(items[ln++]);
-                        PltParts.Item.Add(swept);
+                        prism.layerNo = Convert.ToInt32(items[ln++]);
+                        prism.cR = Convert.ToInt32(items[ln++]);
+                        prism.cG = Convert.ToInt32(items[ln++]);
+                        prism.cB = Convert.ToInt32(items[ln++]);
+                        prism.cA = Convert.ToDouble(items[ln++]);
+                        PltParts.Item.Add(prism);
                     }
 
                     //PYRAMID3
                     else if (items[0].ToUpper() == "PYRAMID3")
                     {
-                        CPyramid3 swept = new CPyramid3();
+                        CPyramid3 pyramid = new CPyramid3();
 
                         int ln = 1;
                         // A PYRAMID3 row always carries 4 points.
                         for (int j = 0; j < 4; j++)
                         {
-                            swept.pnt[j].X = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
-                            swept.pnt[j].Y = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
-                            swept.pnt[j].Z = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            pyramid.pnt[j].X = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            pyramid.pnt[j].Y = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            pyramid.pnt[j].Z = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
                         }
-                        swept.layerNo = Convert.ToInt32(items[ln++]);
-                        swept.cR = Convert.ToInt32(items[ln++]);
-                        swept.cG = Convert.ToInt32(items[ln++]);
-                        swept.cB = Convert.ToInt32(items[ln++]);
-                        swept.cA = Convert.ToDouble(items[ln++]);
-                        PltParts.Item.Add(swept);
+                        pyramid.layerNo = Convert.ToInt32(items[ln++]);
+                        pyramid.cR = Convert.ToInt32(items[ln++]);
+                        pyramid.cG = Convert.ToInt32(items[ln++]);
+                        pyramid.cB = Convert.ToInt32(items[ln++]);
+                        pyramid.cA = Convert.ToDouble(items[ln++]);
+                        PltParts.Item.Add(pyramid);
                     }
 
                     //PYRAMID4
                     else if (items[0].ToUpper() == "PYRAMID4")
                     {
-                        CPyramid4 swept = new CPyramid4();
+                        CPyramid4 pyramid = new CPyramid4();
 
                         int ln = 1;
                         // A PYRAMID4 row always carries 5 points.
                         for (int j = 0; j < 5; j++)
                         {
-                            swept.pnt[j].X = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
-                            swept.pnt[j].Y = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
-                            swept.pnt[j].Z = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            pyramid.pnt[j].X = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            pyramid.pnt[j].Y = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
+                            pyramid.pnt[j].Z = Convert.ToDouble(items[ln++]) / PltParts.LengthUnit;
                         }
-                        swept.layerNo = Convert.ToInt32(items[ln++]);
-                        swept.cR = Convert.ToInt32(items[ln++]);
-                        swept.cG = Convert.ToInt32(items[ln++]);
-                        swept.cB = Convert.ToInt32(items[ln++]);
-                        swept.cA = Convert.ToDouble(items[ln++]);
-                        PltParts.Item.Add(swept);
+                        pyramid.layerNo = Convert.ToInt32(items[ln++]);
+                        pyramid.cR = Convert.ToInt32(items[ln++]);
+                        pyramid.cG = Convert.ToInt32(items[ln++]);
+                        pyramid.cB = Convert.ToInt32(items[ln++]);
+                        pyramid.cA = Convert.ToDouble(items[ln++]);
+                        PltParts.Item.Add(pyramid);
                     }
 
                     //SWEPTNR
@@ -430,18 +430,18 @@ namespace IfcConverter
                     //BREP
                     else if (items[0].ToUpper() == "BREP")
                     {
-                        CBrep sw = new CBrep();
+                        CBrep brep = new CBrep();
 
                         int np = 0;
                         np = Convert.ToInt32(items[1]);
-                        sw.layerNo = Convert.ToInt32(items[2]);
-                        sw.cR = Convert.ToInt32(items[3]);
-                        sw.cG = Convert.ToInt32(items[4]);
-                        sw.cB = Convert.ToInt32(items[5]);
-                        sw.cA = Convert.ToDouble(items[6]);
+                        brep.layerNo = Convert.ToInt32(items[2]);
+                        brep.cR = Convert.ToInt32(items[3]);
+                        brep.cG = Convert.ToInt32(items[4]);
+                        brep.cB = Convert.ToInt32(items[5]);
+                        brep.cA = Convert.ToDouble(items[6]);
                         for (int i = 0; i < np; i++)
                         {
-                            sw.face.Add(new List<Vector3d>());
+                            brep.face.Add(new List<Vector3d>());
                             line = sr.ReadLine();
                             items = line.Split(',');
                             int nj = Convert.ToInt32(items[0]);
@@ -450,12 +450,12 @@ namespace IfcConverter
                             // 7, 10 and the last vertex uses fields 10 to 12.
                             for (int j = 1; j < (nj * 3 - 1); j += 3)
                             {
-                                sw.face[i].Add(new Vector3d(Convert.ToDouble(items[j]) / PltParts.LengthUnit,
+                                brep.face[i].Add(new Vector3d(Convert.ToDouble(items[j]) / PltParts.LengthUnit,
                                     Convert.ToDouble(items[j + 1]) / PltParts.LengthUnit,
                                     Convert.ToDouble(items[j + 2]) / PltParts.LengthUnit));
                             }
                         }
-                        PltParts.Item.Add(sw);
+                        PltParts.Item.Add(brep);
                     }
                 }
             }
