@@ -68,8 +68,8 @@ namespace IfcConverter
         public const UInt32 FLASHW_ALL = 3;
         public const UInt32 FLASHW_TIMER = 4;
         /// <summary>
-        /// 12 is TIMERNOFG (8) together with TRAY (2 | ... as documented), and it keeps flashing
-        /// until the window comes to the foreground.
+        /// 12 (0x0C) is FLASHW_TIMER (4) together with 8, and it keeps flashing until the window
+        /// comes to the foreground.
         /// </summary>
         public const UInt32 FLASHW_TIMERNOFG = 12;
         #endregion
