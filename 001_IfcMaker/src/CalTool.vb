@@ -270,9 +270,9 @@ Module CalTool
         ' skips the -1 entries.
         ReDim duplc(np)
 
-        Dim t1, t2, t3 As Double
-        Dim t4, t5, t6 As Double
-        Dim i1, i2 As Double
+        Dim px, py, x1 As Double
+        Dim y1, x2, y2 As Double
+        Dim x3, y3 As Double
         Dim k As Integer
         Dim gd As Double
         Dim gdq As Double
@@ -418,20 +418,20 @@ Module CalTool
                     k = 0
                     For is2 = 0 To np - 1
                         If is2 = kstk1 Or is2 = kstk2 Or is2 = kstk3 Then Continue For
-                        t1 = x(is2)
-                        t2 = y(is2)
-                        t3 = x(kstk1)
-                        t4 = y(kstk1)
-                        t5 = x(kstk2)
-                        t6 = y(kstk2)
-                        i1 = x(kstk3)
-                        i2 = y(kstk3)
+                        px = x(is2)
+                        py = y(is2)
+                        x1 = x(kstk1)
+                        y1 = y(kstk1)
+                        x2 = x(kstk2)
+                        y2 = y(kstk2)
+                        x3 = x(kstk3)
+                        y3 = y(kstk3)
                         ' The edges are tested in reverse order, k1→k3, k3→k2, k2→k1, so each test
                         ' is negative only on the triangle's inner side. A vertex strictly inside
                         ' all three rejects this ear; one lying on an edge does not.
-                        If jcal_vec2(t3, t4, i1, i2, t3, t4, t1, t2) >= 0.0 Then Continue For
-                        If jcal_vec2(i1, i2, t5, t6, i1, i2, t1, t2) >= 0.0 Then Continue For
-                        If jcal_vec2(t5, t6, t3, t4, t5, t6, t1, t2) >= 0.0 Then Continue For
+                        If jcal_vec2(x1, y1, x3, y3, x1, y1, px, py) >= 0.0 Then Continue For
+                        If jcal_vec2(x3, y3, x2, y2, x3, y3, px, py) >= 0.0 Then Continue For
+                        If jcal_vec2(x2, y2, x1, y1, x2, y2, px, py) >= 0.0 Then Continue For
                         gd = 0.0
 
                         ' 
@@ -651,24 +651,24 @@ Module CalTool
     ''' <returns>真なら内側にある</returns>
     Public Function detectPointIsEnclosedByPolygon(p As Vector3d, v0 As Vector3d, v1 As Vector3d, v2 As Vector3d) As Boolean
         ' Only three vertices are used, so the polygon here is a triangle, and the winding of v0,
-        ' v1, v2 sets the direction of r.
-        Dim r As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, v2 - v1))
+        ' v1, v2 sets the direction of triangleNormalVec.
+        Dim triangleNormalVec As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, v2 - v1))
 
-        Dim p0 As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, p - v1))
-        Dim p1 As Vector3d = Vector3d.Normalize(Vector3d.Cross(v2 - v1, p - v2))
-        Dim p2 As Vector3d = Vector3d.Normalize(Vector3d.Cross(v0 - v2, p - v0))
+        Dim criterion01 As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, p - v1))
+        Dim criterion12 As Vector3d = Vector3d.Normalize(Vector3d.Cross(v2 - v1, p - v2))
+        Dim criterion20 As Vector3d = Vector3d.Normalize(Vector3d.Cross(v0 - v2, p - v0))
 
-        ' Each sub-triangle normal must match r to within 0.0001 of the dot product, about 0.8°. A
-        ' point across any edge flips one normal and fails.
-        If 1.0 - Vector3d.Dot(r, p0) > 0.0001 Then
+        ' Each sub-triangle normal must match triangleNormalVec to within 0.0001 of the dot
+        ' product, about 0.8°. A point across any edge flips one normal and fails.
+        If 1.0 - Vector3d.Dot(triangleNormalVec, criterion01) > 0.0001 Then
             Return False
         End If
 
-        If 1.0 - Vector3d.Dot(r, p1) > 0.0001 Then
+        If 1.0 - Vector3d.Dot(triangleNormalVec, criterion12) > 0.0001 Then
             Return False
         End If
 
-        If 1.0 - Vector3d.Dot(r, p2) > 0.0001 Then
+        If 1.0 - Vector3d.Dot(triangleNormalVec, criterion20) > 0.0001 Then
             Return False
         End If
 
@@ -690,16 +690,16 @@ Module CalTool
                                                         v0 As Vector3d, v1 As Vector3d, v2 As Vector3d,
                                                         ByRef parat As Double) As Vector3d
 
-        Dim an As Double = calcDistancePointAndPlane(a, v0, v1, v2)
-        Dim an1 As Double = calcDistancePointAndPlane(b, v0, v1, v2)
+        Dim distanceAP As Double = calcDistancePointAndPlane(a, v0, v1, v2)
+        Dim distanceBP As Double = calcDistancePointAndPlane(b, v0, v1, v2)
 
         ' a and b lie on opposite sides, so the unsigned distances split the segment: 2 above and
-        ' 6 below give ant = 0.25. If both points lie on the plane, the denominator is zero.
-        Dim ant As Double = an / (an + an1)
+        ' 6 below give t = 0.25. If both points lie on the plane, the denominator is zero.
+        Dim t As Double = distanceAP / (distanceAP + distanceBP)
 
-        parat = ant
+        parat = t
 
-        Return (b - a) * ant + a
+        Return (b - a) * t + a
 
     End Function
     '''
@@ -714,13 +714,13 @@ Module CalTool
     Public Function calcDistancePointAndPlane(p As Vector3d,
                                                v0 As Vector3d, v1 As Vector3d, v2 As Vector3d) As Double
 
-        Dim pr As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, v2 - v1))
+        Dim triangleNormalVec As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, v2 - v1))
 
         ' The centroid serves as a point on the plane. The three points must not be collinear, or
         ' the normal has no direction.
-        Dim vt As Vector3d = (v0 + v1 + v2) / 3
+        Dim centerPosOfTriangle As Vector3d = (v0 + v1 + v2) / 3
 
-        Return Math.Abs(Vector3d.Dot(pr, p - vt))
+        Return Math.Abs(Vector3d.Dot(triangleNormalVec, p - centerPosOfTriangle))
 
     End Function
     '''
@@ -729,14 +729,14 @@ Module CalTool
     ''' </summary>
     Public Function detectCollisionLineSegmentAndPlane(a As Vector3d, b As Vector3d,
                                                        v0 As Vector3d, v1 As Vector3d, v2 As Vector3d) As Boolean
-        Dim pr As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, v2 - v1))
+        Dim triangleNormalVec As Vector3d = Vector3d.Normalize(Vector3d.Cross(v1 - v0, v2 - v1))
 
-        Dim vt As Vector3d = (v0 + v1 + v2) / 3
+        Dim centerPosOfTriangle As Vector3d = (v0 + v1 + v2) / 3
 
         ' The signed distances must have opposite signs or one must be zero. The tolerance applies
         ' to their product, so two points 0.002 on the same side (product 4e-6) also count as
         ' touching.
-        If Vector3d.Dot(a - vt, pr) * Vector3d.Dot(b - vt, pr) <= 0.00001 Then
+        If Vector3d.Dot(a - centerPosOfTriangle, triangleNormalVec) * Vector3d.Dot(b - centerPosOfTriangle, triangleNormalVec) <= 0.00001 Then
             Return True
         Else
             Return False
