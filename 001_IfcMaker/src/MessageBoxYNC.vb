@@ -21,20 +21,20 @@ Public Class MessageBoxYNC
         ' Each character is measured alone in the auto-sized label; a line break follows the
         ' character with which the running width reaches 890.
         If Label1.Width + spaceX * 2 >= MaximumSize.Width Then
-            Dim flag As Integer = 0
+            Dim lineWidth As Integer = 0
             Dim wrapped As String = ""
             For i As Integer = 0 To (message2.Length) - 1
                 Label1.Text = message2(i)
                 wrapped = wrapped + message2(i)
-                flag = flag + (Label1.Width - Label1.Margin.Left - Label1.Margin.Right)
-                If flag >= MaximumSize.Width - spaceX * 2 Then
+                lineWidth = lineWidth + (Label1.Width - Label1.Margin.Left - Label1.Margin.Right)
+                If lineWidth >= MaximumSize.Width - spaceX * 2 Then
                     wrapped = wrapped + vbNewLine
-                    flag = 0
+                    lineWidth = 0
                 End If
                 ' A line feed already in the message starts a fresh line, so the running width
                 ' restarts at zero.
-                If message2(i) = Chr(10) Then
-                    flag = 0
+                If message2(i) = ControlChars.Lf Then
+                    lineWidth = 0
                 End If
             Next
             ' Needed because the measuring loop left only the last character in the label.
