@@ -1144,17 +1144,15 @@ Module CalTool
         x2 = New Vector3d(b.X - z.X, b.Y - z.Y, b.Z - z.Z)
         x3 = New Vector3d(c.X - z.X, c.Y - z.Y, c.Z - z.Z)
 
-        Dim v As Double
         ' This is the triple product (a - z)·((b - z)×(c - z)) / 6. It is signed and turns
         ' negative when the vertex order is reversed. (1,0,0), (0,1,0), (0,0,1) and the origin
         ' give 1/6. The unit is the cube of the input unit.
-        v = (x1.Y * x2.Z * x3.X +
+        Return (x1.Y * x2.Z * x3.X +
             x1.Z * x2.X * x3.Y +
             x1.X * x2.Y * x3.Z -
             x1.Z * x2.Y * x3.X -
             x1.X * x2.Z * x3.Y -
             x1.Y * x2.X * x3.Z) / 6
-        Return v
 
     End Function
 
@@ -1167,10 +1165,8 @@ Module CalTool
     ''' <param name="z">四面体の座標４</param>
     ''' <returns>四面体の重心座標</returns>
     Function cal_tetrahedron_G(a As Vector3d, b As Vector3d, c As Vector3d, z As Vector3d) As Vector3d
-        Dim g As Vector3d
         ' Vertex average; (1,0,0), (0,1,0), (0,0,1) and the origin give (0.25, 0.25, 0.25).
-        g = (a + b + c + z) / 4
-        Return g
+        Return (a + b + c + z) / 4
     End Function
 End Module
 End Namespace
