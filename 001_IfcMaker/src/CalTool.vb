@@ -140,8 +140,8 @@ Module CalTool
         'o 隅の丸め座標
         '丸めの中心を求める
         Dim alpha, cKori, iNai As Double
-        Dim cRyou As Vector3d
-        Dim cClone As Vector3d
+        Dim stTangent As Vector3d
+        Dim edTangent As Vector3d
         Dim i, j As Integer
         Dim cKjk, iir, jir1, jir2 As Vector3d
 
@@ -149,15 +149,15 @@ Module CalTool
         ' cKori is the distance from the corner to each tangent point, R / tan(alpha / 2). For a
         ' 90° corner and TekR = 1 it is 1.
         cKori = TekR / Math.Tan(alpha / 2)
-        ' A negative offset measured from cnPnt pulls back along each leg, so cRyou and cClone are
-        ' the tangent points on the start and end legs.
-        CalTool.Cal_hrz(stPnt, cnPnt, -cKori, cRyou)
-        CalTool.Cal_hrz(edPnt, cnPnt, -cKori, cClone)
+        ' A negative offset measured from cnPnt pulls back along each leg, so stTangent and
+        ' edTangent are the tangent points on the start and end legs.
+        CalTool.Cal_hrz(stPnt, cnPnt, -cKori, stTangent)
+        CalTool.Cal_hrz(edPnt, cnPnt, -cKori, edTangent)
         ' The chord midpoint lies R·cos²(alpha/2)/sin(alpha/2) from the corner and the centre lies
         ' R/sin(alpha/2), so iNai = R·sin(alpha/2) is the gap between them. For a 90° corner and R
         ' = 1 the midpoint is 0.707 from the corner and the centre 1.414.
         iNai = TekR * Math.Sin(alpha / 2)
-        iir = (cRyou + cClone) / 2
+        iir = (stTangent + edTangent) / 2
         ' Extending the corner-to-midpoint line by iNai past the midpoint lands on the arc centre
         ' cKjk.
         CalTool.Cal_hrz(cnPnt, iir, iNai, cKjk)
@@ -166,8 +166,9 @@ Module CalTool
         iir = Vector3d.Subtract(cnPnt, cKjk)
         iir = Vector3d.Normalize(iir)
 
-        ' CornerPos is replaced here and holds CorSegN + 1 points, running from cRyou to cClone.
-        CornerPos = CreateOrbitPoints(cRyou, cKjk, cClone, CorSegN)
+        ' CornerPos is replaced here and holds CorSegN + 1 points, running from stTangent to
+        ' edTangent.
+        CornerPos = CreateOrbitPoints(stTangent, cKjk, edTangent, CorSegN)
 
         '管の形状指定(円)
         '始点が円の場合
@@ -178,7 +179,7 @@ Module CalTool
             Dim thta As Double
             Dim iVec, jVec As Vector3d
 
-            jir1 = Vector3d.Cross(cClone - cKjk, cRyou - cKjk)
+            jir1 = Vector3d.Cross(edTangent - cKjk, stTangent - cKjk)
             jir1 = Vector3d.Normalize(jir1)
 
 
@@ -231,7 +232,7 @@ Module CalTool
 
             ' Taking the cross product in start-to-end order makes a positive angle about jir1
             ' turn CornerPos(0) toward CornerPos(i).
-            jir1 = Vector3d.Cross(cRyou - cKjk, cClone - cKjk)
+            jir1 = Vector3d.Cross(stTangent - cKjk, edTangent - cKjk)
             jir1 = Vector3d.Normalize(jir1)
 
             For i = 1 To CornerPos.Count - 1
