@@ -4,8 +4,6 @@ Option Explicit On
 Imports System.Drawing.Drawing2D
 Imports System.Windows.Forms.VisualStyles.VisualStyleElement.StartPanel
 Imports AECLicense2.AECLicense2
-Imports Ifc2x3.QuantityResource
-Imports IfcMaker.AS_Form
 Imports OpenTK
 Imports OpenTK.Graphics
 Imports OpenTK.Graphics.OpenGL
@@ -14,9 +12,6 @@ Imports OpenTK.Input
 
 Imports System.Security.AccessControl
 Imports System.Xml.XPath
-Imports Ifc2x3.GeometricConstraintResource
-Imports Ifc2x3.ExternalReferenceResource
-Imports Ifc2x3.MeasureResource
 Imports System.Runtime.InteropServices.ComTypes
 Imports System.Xml.Serialization
 

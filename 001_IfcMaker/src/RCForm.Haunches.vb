@@ -1,5 +1,4 @@
 Imports System.Drawing.Text
-Imports IfcMaker.UserControlMkr
 Imports OpenTK.Graphics.OpenGL
 Imports OpenTK.GLControl
 
