@@ -1,5 +1,4 @@
 Imports OpenTK
-Imports OpenTK.Graphics
 Imports OpenTK.Graphics.OpenGL
 
 Namespace IfcMaker

@@ -1,19 +1,6 @@
 Option Explicit On
 
-
-Imports System.Drawing.Drawing2D
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.StartPanel
 Imports AECLicense2.AECLicense2
-Imports OpenTK
-Imports OpenTK.Graphics
-Imports OpenTK.Graphics.OpenGL
-Imports OpenTK.Input
-
-
-Imports System.Security.AccessControl
-Imports System.Xml.XPath
-Imports System.Runtime.InteropServices.ComTypes
-Imports System.Xml.Serialization
 
 Namespace IfcMaker
 Partial Public Class RCForm

@@ -1,7 +1,3 @@
-Imports System.Drawing.Text
-Imports OpenTK.Graphics.OpenGL
-Imports OpenTK.GLControl
-
 Namespace IfcMaker
 Partial Public Class RCForm
     Inherits Form

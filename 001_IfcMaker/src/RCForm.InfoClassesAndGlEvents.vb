@@ -1,6 +1,4 @@
-Imports System.Math
 Imports OpenTK                      '基本クラス
-Imports OpenTK.Graphics
 Imports OpenTK.Graphics.OpenGL
 
 Namespace IfcMaker

@@ -1,6 +1,3 @@
-Imports OpenTK
-Imports OpenTK.Graphics.OpenGL
-
 Namespace IfcMaker
 Partial Public Class RCForm
   Inherits Form

@@ -1,11 +1,3 @@
-#Region "Imports"
-
-Imports OpenTK
-Imports OpenTK.Graphics.OpenGL
-Imports System
-
-#End Region ' Imports
-
 Namespace IfcMaker
 Partial Public Class RCForm
     Inherits Form

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports System.IO
 Imports OpenTK
-Imports OpenTK.Graphics.OpenGL
 
 Namespace IfcMaker
 Partial Public Class RCForm

@@ -1,4 +1,3 @@
-Imports System.Windows
 Namespace IfcMaker
 Partial Public Class RCForm
     Inherits System.Windows.Forms.Form

@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports System.Math
 Imports OpenTK
-Imports OpenTK.Graphics
 Imports OpenTK.Graphics.OpenGL
 
 Namespace IfcMaker

@@ -1,14 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports System.Runtime.InteropServices
-Imports System
-Imports System.ComponentModel
-Imports System.Windows.Forms
-Imports OpenTK.Graphics.OpenGL
-Imports OpenTK.Input
 Imports OpenTK
-Imports IfcMaker
-Imports System.Resources
 
 Namespace IfcMaker
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
