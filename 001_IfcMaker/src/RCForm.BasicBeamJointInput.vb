@@ -8,11 +8,11 @@ Partial Public Class RCForm
 
     Private Sub ControlToData_Khn()
         Dim i As Integer
-        Dim newHariLcnt As Integer
-        Dim newHariBcnt As Integer
+        Dim oldHariLcnt As Integer
+        Dim oldHariBcnt As Integer
 
-        newHariLcnt = cntHariL
-        newHariBcnt = cntHariB
+        oldHariLcnt = cntHariL
+        oldHariBcnt = cntHariB
 
         ' Val returns 0 for empty or non-numeric text. The counts are Integer, so a fractional
         ' entry is rounded on assignment.
@@ -39,24 +39,24 @@ Partial Public Class RCForm
         ' 1 when the checkbox is ticked, otherwise 0.
         ShobanSw = IIf(ChkBoxShoban.Checked, 1, 0)
 
-        If cntHariB > newHariBcnt Then
-            For i = newHariBcnt To cntHariB - 1
+        If cntHariB > oldHariBcnt Then
+            For i = oldHariBcnt To cntHariB - 1
                 HariL.Add(New HariInfo)
             Next
-        ElseIf cntHariB < newHariBcnt Then
+        ElseIf cntHariB < oldHariBcnt Then
             ' Removal runs from the highest index down, so RemoveAt never shifts an index still
             ' waiting to be removed.
-            For i = newHariBcnt - 1 To cntHariB Step -1
+            For i = oldHariBcnt - 1 To cntHariB Step -1
                 HariL.RemoveAt(i)
             Next
         End If
 
-        If cntHariL > newHariLcnt Then
-            For i = newHariLcnt To cntHariL - 1
+        If cntHariL > oldHariLcnt Then
+            For i = oldHariLcnt To cntHariL - 1
                 HariB.Add(New HariInfo)
             Next
-        ElseIf cntHariL < newHariLcnt Then
-            For i = newHariLcnt - 1 To cntHariL Step -1
+        ElseIf cntHariL < oldHariLcnt Then
+            For i = oldHariLcnt - 1 To cntHariL Step -1
                 HariB.RemoveAt(i)
             Next
         End If
@@ -64,68 +64,68 @@ Partial Public Class RCForm
         ' Rows (cntHariB) are resized before columns (cntHariL). New rows start with the old
         ' column count, and the column step then pads or trims every surviving row, new ones
         ' included.
-        If cntHariB > newHariBcnt Then
-            For i = newHariBcnt To cntHariB - 1
+        If cntHariB > oldHariBcnt Then
+            For i = oldHariBcnt To cntHariB - 1
                 Stg.Add(New List(Of SetsugoInfo))
-                For j = 0 To newHariLcnt - 1
+                For j = 0 To oldHariLcnt - 1
                     Stg(i).Add(New SetsugoInfo)
                 Next
             Next
-        ElseIf cntHariB < newHariBcnt Then
-            For i = newHariBcnt - 1 To cntHariB Step -1
+        ElseIf cntHariB < oldHariBcnt Then
+            For i = oldHariBcnt - 1 To cntHariB Step -1
                 Stg.RemoveAt(i)
             Next
         End If
         ' After the row step there are exactly cntHariB rows, so this loop only touches rows that
         ' exist.
-        If cntHariL > newHariLcnt Then
+        If cntHariL > oldHariLcnt Then
             For i = 0 To cntHariB - 1
                 Dim n As Integer = Stg(i).Count
                 For j = n To cntHariL - 1
                     Stg(i).Add(New SetsugoInfo)
                 Next
             Next
-        ElseIf cntHariL < newHariLcnt Then
+        ElseIf cntHariL < oldHariLcnt Then
             For i = 0 To cntHariB - 1
-                For j = newHariLcnt - 1 To cntHariL Step -1
+                For j = oldHariLcnt - 1 To cntHariL Step -1
                     Stg(i).RemoveAt(j)
                 Next
             Next
         Else
-            For i = newHariBcnt To cntHariB - 1
+            For i = oldHariBcnt To cntHariB - 1
                 For j = Stg(i).Count To cntHariL - 1
                     Stg(i).Add(New SetsugoInfo)
                 Next
             Next
         End If
 
-        If cntHariB > newHariBcnt Then
-            For i = newHariBcnt To cntHariB - 1
+        If cntHariB > oldHariBcnt Then
+            For i = oldHariBcnt To cntHariB - 1
                 Kkf.Add(New List(Of KakufukuInfo))
-                For j = 0 To newHariLcnt - 1
+                For j = 0 To oldHariLcnt - 1
                     Kkf(i).Add(New KakufukuInfo)
                 Next
             Next
-        ElseIf cntHariB < newHariBcnt Then
-            For i = newHariBcnt - 1 To cntHariB Step -1
+        ElseIf cntHariB < oldHariBcnt Then
+            For i = oldHariBcnt - 1 To cntHariB Step -1
                 Kkf.RemoveAt(i)
             Next
         End If
-        If cntHariL > newHariLcnt Then
+        If cntHariL > oldHariLcnt Then
             For i = 0 To cntHariB - 1
                 Dim n As Integer = Kkf(i).Count
                 For j = n To cntHariL - 1
                     Kkf(i).Add(New KakufukuInfo)
                 Next
             Next
-        ElseIf cntHariL < newHariLcnt Then
+        ElseIf cntHariL < oldHariLcnt Then
             For i = 0 To cntHariB - 1
-                For j = newHariLcnt - 1 To cntHariL Step -1
+                For j = oldHariLcnt - 1 To cntHariL Step -1
                     Kkf(i).RemoveAt(j)
                 Next
             Next
         Else
-            For i = newHariBcnt To cntHariB - 1
+            For i = oldHariBcnt To cntHariB - 1
                 For j = Kkf(i).Count To cntHariL - 1
                     Kkf(i).Add(New KakufukuInfo)
                 Next
@@ -135,22 +135,22 @@ Partial Public Class RCForm
         ' The flag is set only when KuiN changes size, and it is cleared on every call.
         cntHariChangeFlag = False
 
-        If cntHariB > newHariBcnt Then
-            For i = newHariBcnt To cntHariB - 1
+        If cntHariB > oldHariBcnt Then
+            For i = oldHariBcnt To cntHariB - 1
                 KuiN.Add(New List(Of Integer))
-                For j = 0 To newHariLcnt - 1
+                For j = 0 To oldHariLcnt - 1
                     ' A newly added joint starts with a pile count of 1.
                     KuiN.Item(i).Add(1)
                 Next
             Next
             cntHariChangeFlag = True
-        ElseIf cntHariB < newHariBcnt Then
-            For i = newHariBcnt - 1 To cntHariB Step -1
+        ElseIf cntHariB < oldHariBcnt Then
+            For i = oldHariBcnt - 1 To cntHariB Step -1
                 KuiN.RemoveAt(i)
             Next
             cntHariChangeFlag = True
         End If
-        If cntHariL > newHariLcnt Then
+        If cntHariL > oldHariLcnt Then
             For i = 0 To cntHariB - 1
                 Dim n As Integer = KuiN(i).Count
                 For j = n To cntHariL - 1
@@ -158,15 +158,15 @@ Partial Public Class RCForm
                 Next
             Next
             cntHariChangeFlag = True
-        ElseIf cntHariL < newHariLcnt Then
+        ElseIf cntHariL < oldHariLcnt Then
             For i = 0 To cntHariB - 1
-                For j = newHariLcnt - 1 To cntHariL Step -1
+                For j = oldHariLcnt - 1 To cntHariL Step -1
                     KuiN(i).RemoveAt(j)
                 Next
             Next
             cntHariChangeFlag = True
         Else
-            For i = newHariBcnt To cntHariB - 1
+            For i = oldHariBcnt To cntHariB - 1
                 For j = KuiN(i).Count To cntHariL - 1
                     KuiN(i).Add(1)
                 Next
@@ -331,7 +331,7 @@ Partial Public Class RCForm
         End If
         Dim i As Integer
         Dim WkGrid As AEC_GRID
-        Dim i1 As Double
+        Dim endSpacing As Double
         Dim L As Double
 
         L = 0
@@ -341,11 +341,11 @@ Partial Public Class RCForm
         Next
         WkGrid = Nothing
 
-        i1 = 0
+        endSpacing = 0
         ' Whatever the pitches leave of AllB. For example, AllB 10 with pitches 3 and 3 gives
         ' 4.000.
-        i1 = AllB - L
-        LblHariLP.Text = "端部間隔 = " + Format(i1, "0.000") + " m" + vbNewLine + "(梁中心→陸側端部)"
+        endSpacing = AllB - L
+        LblHariLP.Text = "端部間隔 = " + Format(endSpacing, "0.000") + " m" + vbNewLine + "(梁中心→陸側端部)"
     End Sub
 
     Private Sub HariL_Enter(sender As Object, e As EventArgs) Handles GrpBoxHariL01.Enter, GrpBoxHariL02.Enter, GrpBoxHariL01.MouseEnter, GrpBoxHariL02.MouseEnter
@@ -428,7 +428,7 @@ Partial Public Class RCForm
         End If
         Dim i As Integer
         Dim WkGrid As AEC_GRID
-        Dim i1 As Double
+        Dim endSpacing As Double
         Dim L As Double
 
         L = 0
@@ -438,9 +438,9 @@ Partial Public Class RCForm
         Next
         WkGrid = Nothing
 
-        i1 = 0
-        i1 = AllL - L        '端部長さ・・・床版左端から一番右側の梁ピッチまでの長さ
-        LblHariBP.Text = "端部間隔 = " + Format(i1, "0.000") + " m" + vbNewLine + "(梁中心→右側端部)"
+        endSpacing = 0
+        endSpacing = AllL - L        '端部長さ・・・床版左端から一番右側の梁ピッチまでの長さ
+        LblHariBP.Text = "端部間隔 = " + Format(endSpacing, "0.000") + " m" + vbNewLine + "(梁中心→右側端部)"
 
     End Sub
 

@@ -380,54 +380,54 @@ Partial Public Class RCForm
             ErrorMessageView = 0
         Else
             Dim message As String
-            Dim strErrorMess1b As String
-            Dim strErrorMess2b As String
-            Dim strErrorMess3b As String
-            Dim strErrorMess3c As String
+            Dim strErrorDetail As String
+            Dim strErrorLines1 As String
+            Dim strErrorLines2 As String
+            Dim strErrorLines3 As String
             message = ""
-            strErrorMess1b = ""
-            strErrorMess2b = ""
-            strErrorMess3b = ""
-            strErrorMess3c = ""
+            strErrorDetail = ""
+            strErrorLines1 = ""
+            strErrorLines2 = ""
+            strErrorLines3 = ""
 
             ' Each group gets a rule line, then its items on separate lines with no newline after
             ' the last one, then a blank line before the next group.
             message = "以下の寸法Nが正しく入力されていないため、3Dモデルが作成できません。"
             If strErrorMess1.Count > 0 Then
-                strErrorMess1b &= "・「0 < N」になるように入力してください" & Environment.NewLine
+                strErrorDetail &= "・「0 < N」になるように入力してください" & Environment.NewLine
                 For strcnti As Integer = 0 To strErrorMess1.Count - 1
                     If strcnti = strErrorMess1.Count - 1 Then
-                        strErrorMess2b &= strErrorMess1(strcnti)
+                        strErrorLines1 &= strErrorMess1(strcnti)
                     Else
-                        strErrorMess2b &= strErrorMess1(strcnti) & Environment.NewLine
+                        strErrorLines1 &= strErrorMess1(strcnti) & Environment.NewLine
                     End If
                 Next
-                strErrorMess1b &= strErrorMess2b & Environment.NewLine & Environment.NewLine
+                strErrorDetail &= strErrorLines1 & Environment.NewLine & Environment.NewLine
             End If
             If strErrorMess2.Count > 0 Then
-                strErrorMess1b &= "・「0 <= N」になるように入力してください" & Environment.NewLine
+                strErrorDetail &= "・「0 <= N」になるように入力してください" & Environment.NewLine
                 For strcnti As Integer = 0 To strErrorMess2.Count - 1
                     If strcnti = strErrorMess2.Count - 1 Then
-                        strErrorMess3b &= strErrorMess2(strcnti)
+                        strErrorLines2 &= strErrorMess2(strcnti)
                     Else
-                        strErrorMess3b &= strErrorMess2(strcnti) & Environment.NewLine
+                        strErrorLines2 &= strErrorMess2(strcnti) & Environment.NewLine
                     End If
                 Next
-                strErrorMess1b &= strErrorMess3b & Environment.NewLine & Environment.NewLine
+                strErrorDetail &= strErrorLines2 & Environment.NewLine & Environment.NewLine
             End If
             If strErrorMess3.Count > 0 Then
-                strErrorMess1b &= "・「2 <= N <= 20」になるように入力してください" & Environment.NewLine
+                strErrorDetail &= "・「2 <= N <= 20」になるように入力してください" & Environment.NewLine
                 For strcnti As Integer = 0 To strErrorMess3.Count - 1
                     If strcnti = strErrorMess3.Count - 1 Then
-                        strErrorMess3c &= strErrorMess3(strcnti)
+                        strErrorLines3 &= strErrorMess3(strcnti)
                     Else
-                        strErrorMess3c &= strErrorMess3(strcnti) & Environment.NewLine
+                        strErrorLines3 &= strErrorMess3(strcnti) & Environment.NewLine
                     End If
                 Next
-                strErrorMess1b &= strErrorMess3c & Environment.NewLine & Environment.NewLine
+                strErrorDetail &= strErrorLines3 & Environment.NewLine & Environment.NewLine
             End If
 
-            errorMB = New MessageBoxER("入力値エラー", message, strErrorMess1b, 0)
+            errorMB = New MessageBoxER("入力値エラー", message, strErrorDetail, 0)
             ' Shown modeless, so the method returns 1 without waiting for the box to close.
             errorMB.Show(Me)
 

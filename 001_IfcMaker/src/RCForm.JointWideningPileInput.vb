@@ -275,7 +275,7 @@ Partial Public Class RCForm
         Dim i, j, k As Integer
         Dim KuiSuCheck As Boolean
         Dim KuiTmp As New List(Of KuiInfo)
-        Dim ExcelCellk As Integer
+        Dim blockStart As Integer
         Dim p, q, r, s As Integer
 
         KuiNCopy.Clear()
@@ -373,7 +373,7 @@ Partial Public Class RCForm
                         If KuiN(p)(q) > KuiNCopy(p)(q) Then
                             '杭数が増えたときの処理
                             ' With no pile after the position, the new ones go to the end.
-                            ExcelCellk = KuiA.Count
+                            blockStart = KuiA.Count
                             If KuiNCopy(p)(q) = 0 Then
                                 '梁位置上の杭が0本で杭数が増えた場合は、位置順で次にくる杭の前に挿入
                                 r = -1
@@ -383,7 +383,7 @@ Partial Public Class RCForm
                                     ' gives 23.
                                     If r * 10 + s < p * 10 + q And
                                         KuiA(Kn).Bno * 10 + KuiA(Kn).Lno > p * 10 + q Then
-                                        ExcelCellk = Kn
+                                        blockStart = Kn
                                         Exit For
                                     Else
                                         r = KuiA(Kn).Bno
@@ -395,22 +395,22 @@ Partial Public Class RCForm
                                 '杭数が0ではないので同じ梁位置上の杭の後に挿入
                                 For c As Integer = 0 To KuiA.Count - 1
                                     If KuiA(c).Bno = p And KuiA(c).Lno = q Then
-                                        ExcelCellk = c
+                                        blockStart = c
                                         Exit For
                                     End If
                                 Next
                             End If
 
                             For g As Integer = 0 To KuiN(p)(q) - KuiNCopy(p)(q) - 1
-                                KuiA.Insert(ExcelCellk + KuiNCopy(p)(q), New KuiInfo(p, q))
+                                KuiA.Insert(blockStart + KuiNCopy(p)(q), New KuiInfo(p, q))
                             Next
 
                         ElseIf KuiN(p)(q) < KuiNCopy(p)(q) Then
                             '杭数が減ったときの処理　後ろから消える
-                            ExcelCellk = KuiA.Count
+                            blockStart = KuiA.Count
                             For i = 0 To KuiA.Count - 1
                                 If KuiA(i).Bno = p And KuiA(i).Lno = q Then
-                                    ExcelCellk = i
+                                    blockStart = i
                                     Exit For
                                 End If
                             Next
@@ -418,7 +418,7 @@ Partial Public Class RCForm
                             ' block start. Going downward keeps the lower offsets pointing at the
                             ' same entries.
                             For i = KuiNCopy(p)(q) - 1 To KuiN(p)(q) Step -1
-                                KuiA.RemoveAt(ExcelCellk + i)
+                                KuiA.RemoveAt(blockStart + i)
                             Next
                         End If
                     Next
@@ -514,14 +514,14 @@ Partial Public Class RCForm
 
         Dim MsgForm As MessageBoxYNC
         Dim i, j As Integer
-        Dim z, y As Double
+        Dim z, zh As Double
 
         MsgForm = New MessageBoxYNC("実行確認", "梁位置より上部工下端の杭ｚ座標をセットします。よろしいですか？", 2)
         MsgForm.ShowDialog()
         If MsgForm.result = 0 Then
 
             z = 0
-            y = 0
+            zh = 0
             ' With KkfSetSw = 0, every pile on beam i uses the footing height of its j = 0 entry;
             ' otherwise each pile uses its own position's entry.
             If KkfSetSw = 0 Then
@@ -531,10 +531,10 @@ Partial Public Class RCForm
                     ' footing height Ha.
                     z = TnbGL - HosouT - ShobanT - HariL(i).H - Kkf(i)(0).Ha
 
-                    ' The value that CalTool.cal_grad_simple leaves in y is added to z, using the
+                    ' The value that CalTool.cal_grad_simple leaves in zh is added to z, using the
                     ' beam's x and TnbKb * 100.
-                    CalTool.cal_grad_simple(0, HariL(i).x, TnbKb * 100, y)
-                    z = z + y
+                    CalTool.cal_grad_simple(0, HariL(i).x, TnbKb * 100, zh)
+                    z = z + zh
 
                     KuiAGrid.Item(2, cell_k).Value = Format(z, "0.000")
                 Next
@@ -544,8 +544,8 @@ Partial Public Class RCForm
                     j = KuiA(cell_k).Lno
                     z = TnbGL - HosouT - ShobanT - HariL(i).H - Kkf(i)(j).Ha
 
-                    CalTool.cal_grad_simple(0, HariL(i).x, TnbKb * 100, y)
-                    z = z + y
+                    CalTool.cal_grad_simple(0, HariL(i).x, TnbKb * 100, zh)
+                    z = z + zh
 
                     KuiAGrid.Item(2, cell_k).Value = Format(z, "0.000")
                 Next

@@ -551,7 +551,7 @@ Partial Public Class RCForm
         Dim p As New System.Diagnostics.ProcessStartInfo()
         p.FileName = IO.Path.Combine(Application.StartupPath, "IfcConverter.exe")
 
-        Dim ExeNamesBuf() As String
+        Dim OutPathBuf() As String
 
         Dim startX As Integer
         Dim startY As Integer
@@ -570,9 +570,9 @@ Partial Public Class RCForm
         Else
             ' The output path is the data file's path without its extension. For example
             ' "C:\data\pier.ifm" gives "C:\data\pier" and the table "C:\data\pier_volume.csv".
-            ExeNamesBuf = {IO.Path.ChangeExtension(fileName, Nothing)}
-            p.Arguments = """RC横桟橋"" " & """" & ExeNamesBuf(0) & """ " & """" & startX.ToString & """ " & """" & startY.ToString & """"
-            msgbuf = "IFCデータを「" & ExeNamesBuf(0) & ".ifc」に出力します。" & vbCrLf & "保存先を変更せずに出力しますか。"
+            OutPathBuf = {IO.Path.ChangeExtension(fileName, Nothing)}
+            p.Arguments = """RC横桟橋"" " & """" & OutPathBuf(0) & """ " & """" & startX.ToString & """ " & """" & startY.ToString & """"
+            msgbuf = "IFCデータを「" & OutPathBuf(0) & ".ifc」に出力します。" & vbCrLf & "保存先を変更せずに出力しますか。"
         End If
         tdialog = New MessageBoxYNC("保存確認", msgbuf, 0)
         tdialog.ShowDialog()
@@ -584,8 +584,8 @@ Partial Public Class RCForm
             If (fileName = "") Then
                 writeVolume(PltParts, Application.StartupPath & "\" & "無題" & "_volume.csv")
             Else
-                ExeNamesBuf = {IO.Path.ChangeExtension(fileName, Nothing)}
-                writeVolume(PltParts, ExeNamesBuf(0) & "_volume.csv")
+                OutPathBuf = {IO.Path.ChangeExtension(fileName, Nothing)}
+                writeVolume(PltParts, OutPathBuf(0) & "_volume.csv")
             End If
         ElseIf (tdialog.result = 1) Then
             Dim FileNames As String()
@@ -596,8 +596,8 @@ Partial Public Class RCForm
                 ' Only the last path segment is kept as the suggested name, with its extension
                 ' replaced by .ifc.
                 FileNames = fileName.Split("\")
-                ExeNamesBuf = {IO.Path.ChangeExtension(FileNames(FileNames.Length - 1), Nothing)}
-                SaveFileDialog1.FileName = ExeNamesBuf(0) & ".ifc"
+                OutPathBuf = {IO.Path.ChangeExtension(FileNames(FileNames.Length - 1), Nothing)}
+                SaveFileDialog1.FileName = OutPathBuf(0) & ".ifc"
                 SaveFileDialog1.InitialDirectory = dataPath
             End If
 
@@ -609,10 +609,10 @@ Partial Public Class RCForm
             If (SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 ' The chosen path replaces the converter argument, so the IFC file and the volume
                 ' table share one base name.
-                ExeNamesBuf = {IO.Path.ChangeExtension(SaveFileDialog1.FileName, Nothing)}
-                p.Arguments = """RC横桟橋"" " & """" & ExeNamesBuf(0) & """ " & """" & startX.ToString & """ " & """" & startY.ToString & """"
+                OutPathBuf = {IO.Path.ChangeExtension(SaveFileDialog1.FileName, Nothing)}
+                p.Arguments = """RC横桟橋"" " & """" & OutPathBuf(0) & """ " & """" & startX.ToString & """ " & """" & startY.ToString & """"
                 'IFCファイル出力(体積出力も同様)
-                writeVolume(PltParts, ExeNamesBuf(0) & "_volume.csv")
+                writeVolume(PltParts, OutPathBuf(0) & "_volume.csv")
             Else
                 'キャンセルの場合は何もしない
                 Exit Sub

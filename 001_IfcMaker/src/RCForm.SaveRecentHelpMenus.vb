@@ -120,10 +120,10 @@ Partial Public Class RCForm
             ' OData. It is then converted to model data before the input data and coordinates are
             ' rebuilt from it.
             If ReadXMLO(tmpFileName, OData) = False Then
-                Dim emssageEx As New MessageBoxEX("ファイルエラー", "ファイルを読み込むことができませんでした。" & Environment.NewLine & _
+                Dim errorMsgEx As New MessageBoxEX("ファイルエラー", "ファイルを読み込むことができませんでした。" & Environment.NewLine & _
                                                 "ファイルが存在しているか確認してください。")
-                emssageEx.ShowDialog()
-                emssageEx.Dispose()
+                errorMsgEx.ShowDialog()
+                errorMsgEx.Dispose()
                 Exit Sub
             Else
                 SystemDataToModelData()

@@ -75,7 +75,7 @@ Partial Public Class RCForm
         Dim seldepth As Double
         Dim selnames(3) As UInt32
         Dim mindepth As Double = 999.9
-        Dim seldepth_min As Integer = 0
+        Dim nearestName As Integer = 0
 
         ' セレクトモード配列のインデックス
         Dim idx As Integer = 0
@@ -110,11 +110,11 @@ Partial Public Class RCForm
                 mindepth = seldepth
                 ' Only the first name of the nearest hit is returned; on equal depths the earlier
                 ' hit wins.
-                seldepth_min = selnames(0)
+                nearestName = selnames(0)
             End If
         Next
 
-        Return seldepth_min
+        Return nearestName
     End Function
 
     Private Sub ViewCube_GluPickMatrix(ByVal x As Double, ByVal y As Double, ByVal deltax As Double, ByVal deltay As Double, ByVal viewport As Integer())
