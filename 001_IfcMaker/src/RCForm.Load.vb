@@ -39,7 +39,7 @@ Partial Public Class RCForm
         minDistance = 0
         maxDistance = Double.PositiveInfinity
         EPS = 0.000001
-        cameraType = 0
+        cameraType = glCameraType.Perspective
         polygonFill = 1
         polygonLine = 0
         FarLength = 1

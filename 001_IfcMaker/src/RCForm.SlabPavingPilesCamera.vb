@@ -661,7 +661,7 @@ Partial Public Class RCForm
         If cl2 > cl9 Then cl9 = cl2
         If cl3 > cl9 Then cl9 = cl3
 
-        If cameraType = 0 Then 'パース
+        If cameraType = glCameraType.Perspective Then 'パース
             ' In perspective the distance comes from the model height alone and replaces the
             ' largest-extent value. For example, Fovy = 30 and a height of 10 give 10 / tan(15°) ≈
             ' 37.3. A model with zero height puts the camera on the target.
@@ -730,7 +730,7 @@ Partial Public Class RCForm
             GL.LoadIdentity()
         End If
 
-        If cameraType = 0 Then
+        If cameraType = glCameraType.Perspective Then
             Dim v As Vector3d = Vector3d.Subtract(cameraPos, targetPos)
             ' The near plane is fixed at 1. The far plane reaches 10 half-diagonals past the
             ' target. A control height of 0 makes the aspect infinite.

@@ -431,19 +431,19 @@ Partial Public Class RCForm
         RCData.hr.hh.jo.hhb.jhpk.jp = 0
         RCData.hr.hh.jo.hhb.jhpk.jra = 0
         RCData.hr.hh.jo.hhb.jhpk.jra = 0
-        RCData.hr.hh.jo.hhb.jhpk.jk = 2
+        RCData.hr.hh.jo.hhb.jhpk.jk = ErrorType.RequiredInput
 
         RCData.hr.hh.jo.hhb.jhrak.jp = 0
         RCData.hr.hh.jo.hhb.jhrak.jp = 0
         RCData.hr.hh.jo.hhb.jhrak.jra = 0
         RCData.hr.hh.jo.hhb.jhrak.jra = 0
-        RCData.hr.hh.jo.hhb.jhrak.jk = 2
+        RCData.hr.hh.jo.hhb.jhrak.jk = ErrorType.RequiredInput
 
         RCData.hr.hh.jo.hhb.jkk.jp = 0
         RCData.hr.hh.jo.hhb.jkk.jp = 0
         RCData.hr.hh.jo.hhb.jkk.jra = 0
         RCData.hr.hh.jo.hhb.jkk.jra = 0
-        RCData.hr.hh.jo.hhb.jkk.jk = 2
+        RCData.hr.hh.jo.hhb.jkk.jk = ErrorType.RequiredInput
 
         RCData.hr.hk.hkSW = 0  '0:一定
         ' Same hrac by hpc shape as jhra, with every value starting at 0.
