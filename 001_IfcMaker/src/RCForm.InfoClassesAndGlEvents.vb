@@ -348,13 +348,10 @@ Partial Public Class RCForm
             ' Depth test is off so the marker is drawn over the model.
             GL.Disable(EnableCap.DepthTest)
             GL.Disable(EnableCap.Lighting)
-            Dim cx As Double, cy As Double
             GL.Color3(1.0, 1.0, 0.0)
-            cx = clst(0)
-            cy = clst(1)
 
             'ピック点の描画
-            DrawPickPointScreen(cx, cy, 4)
+            DrawPickPointScreen(clst(0), clst(1), 4)
 
             GL.Enable(EnableCap.Lighting)
             GL.Enable(EnableCap.DepthTest)
@@ -413,13 +410,10 @@ Partial Public Class RCForm
             rotateEnd.X = e.X
             rotateEnd.Y = e.Y
             rotateDelta = Vector2.Subtract(rotateEnd, rotateStart)
-            Dim temp As Double
             ' A drag across the full width turns 2π × rotateSpeed. For example, 100 px on an 800
             ' px wide control at speed 1 gives about 0.785 rad (45°).
-            temp = 2 * Math.PI * rotateDelta.X / GlControl1.Width * rotateSpeed
-            thetaDelta -= temp
-            temp = 2 * Math.PI * rotateDelta.Y / GlControl1.Height * rotateSpeed
-            phiDelta -= temp
+            thetaDelta -= 2 * Math.PI * rotateDelta.X / GlControl1.Width * rotateSpeed
+            phiDelta -= 2 * Math.PI * rotateDelta.Y / GlControl1.Height * rotateSpeed
 
             ' The start is moved to the end so each move event adds only its own step.
             rotateStart.X = rotateEnd.X

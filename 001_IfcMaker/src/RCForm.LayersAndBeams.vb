@@ -286,14 +286,10 @@ Partial Public Class RCForm
 
             sy = Math.Min(sy, sgx)
             ey = Math.Max(ey, egx)
-            Dim l3 = New Line3D(sgx, hpl3D(ii).tlsl(kk).y1, hpl3D(ii).tlsl(kk).z1, egx, hpl3D(ii).tlsl(kk).y2, hpl3D(ii).tlsl(kk).z2)
-            haribot3D(ii).tlsl.Add(l3)
-            Dim r3 = New Line3D(sgx, hpl3D(ii).trgl(kk).y1, hpl3D(ii).trgl(kk).z1, egx, hpl3D(ii).trgl(kk).y2, hpl3D(ii).trgl(kk).z2)
-            haribot3D(ii).trgl.Add(r3)
-            Dim lb3 = New Line3D(sgx, hpl3D(ii).blsl(kk).y1, hpl3D(ii).blsl(kk).z1, egx, hpl3D(ii).blsl(kk).y2, hpl3D(ii).blsl(kk).z2)
-            haribot3D(ii).blsl.Add(lb3)
-            Dim rb3 = New Line3D(sgx, hpl3D(ii).brgl(kk).y1, hpl3D(ii).brgl(kk).z1, egx, hpl3D(ii).brgl(kk).y2, hpl3D(ii).brgl(kk).z2)
-            haribot3D(ii).brgl.Add(rb3)
+            haribot3D(ii).tlsl.Add(New Line3D(sgx, hpl3D(ii).tlsl(kk).y1, hpl3D(ii).tlsl(kk).z1, egx, hpl3D(ii).tlsl(kk).y2, hpl3D(ii).tlsl(kk).z2))
+            haribot3D(ii).trgl.Add(New Line3D(sgx, hpl3D(ii).trgl(kk).y1, hpl3D(ii).trgl(kk).z1, egx, hpl3D(ii).trgl(kk).y2, hpl3D(ii).trgl(kk).z2))
+            haribot3D(ii).blsl.Add(New Line3D(sgx, hpl3D(ii).blsl(kk).y1, hpl3D(ii).blsl(kk).z1, egx, hpl3D(ii).blsl(kk).y2, hpl3D(ii).blsl(kk).z2))
+            haribot3D(ii).brgl.Add(New Line3D(sgx, hpl3D(ii).brgl(kk).y1, hpl3D(ii).brgl(kk).z1, egx, hpl3D(ii).brgl(kk).y2, hpl3D(ii).brgl(kk).z2))
 
             Exit For
           End If

@@ -390,8 +390,7 @@ Partial Public Class RCForm
             Dim srnx As Double = 0
             For kracs As Integer = 0 To RCData.rck.krac - 1
                 srnx += RCData.rck.kira(kracs)
-                Dim srnx2 As Double = srnx
-                Dim csL2 As New Line(srnx2, 0, srnx2, RCData.rck.jl)
+                Dim csL2 As New Line(srnx, 0, srnx, RCData.rck.jl)
 
                 Dim xc As Double = 0
                 Dim yc As Double = 0
