@@ -208,16 +208,16 @@ Partial Public Class RCForm
         For i = npos - 1 To 1 Step -1
             ' Read entry.
             sKey = "RecentFile" & CStr(i)
-            sBuf = GetSetting("IfcMaker_RC", "Recent Files", sKey, "")
+            sBuf = GetSetting("IfcMaker_RC", ThisKey, sKey, "")
             ' Write entry.
             If sBuf <> "" Then
                 sKey = "RecentFile" & CStr(i + 1)
-                SaveSetting("IfcMaker_RC", "Recent Files", sKey, sBuf)
+                SaveSetting("IfcMaker_RC", ThisKey, sKey, sBuf)
             End If
         Next i
 
         ' Write most recently used file to registry.
-        SaveSetting("IfcMaker_RC", "Recent Files", "RecentFile1", OpenFileName)
+        SaveSetting("IfcMaker_RC", ThisKey, "RecentFile1", OpenFileName)
 
     End Sub
 
@@ -227,10 +227,10 @@ Partial Public Class RCForm
         Dim Settings
 
         '起動ファイル位置の取得
-        If GetSetting("IfcMaker_RC", "Recent Files", "RecentFile1", "") = Nothing Then
+        If GetSetting("IfcMaker_RC", ThisKey, "RecentFile1", "") = Nothing Then
             dataPath = appPath & "\DATA"
         Else
-            dataPath = GetSetting("IfcMaker_RC", "Recent Files", "RecentFile1", "")
+            dataPath = GetSetting("IfcMaker_RC", ThisKey, "RecentFile1", "")
             Dim pathLen As Integer = Len(dataPath)
             ' Scans back to the last "\". "C:\d\a.ifm" becomes "C:\d\".
             For i = 0 To pathLen - 1
@@ -242,7 +242,7 @@ Partial Public Class RCForm
 
             ' GetAllSettings returns a 2-D array, with the key in column 0 and the value in column
             ' 1.
-            Settings = (GetAllSettings("IfcMaker_RC", "Recent Files"))
+            Settings = (GetAllSettings("IfcMaker_RC", ThisKey))
             dataPath = System.IO.Path.GetDirectoryName(CType(Settings(0, 1), String))
 
             ' Reset the recent file names.
