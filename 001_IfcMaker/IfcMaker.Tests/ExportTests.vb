@@ -6,39 +6,45 @@ Public Class ExportTests
     <Fact>
     Sub IfcExport_WritesTheVolumeTableAndBothIfcFilesThroughTheConverter()
         ' The export runs IfcConverter.exe from the exe's folder, here the test host's.
-        For Each n In {"IfcConverter.exe", "IFCsvr.dll", "OpenTK.dll", "OpenTK.dll.config"}
-            File.Copy(Path.Combine(TestUtil.Bin, n), Path.Combine(Application.StartupPath, n), True)
+        ' The copies are removed again, so that the next run loads its own build of the converter.
+        Dim copies = {"IfcConverter.exe", "IFCsvr.dll", "OpenTK.dll", "OpenTK.dll.config"}.Select(Function(n) Path.Combine(Application.StartupPath, n)).ToList()
+        For Each c In copies
+            File.Copy(Path.Combine(TestUtil.Bin, Path.GetFileName(c)), c, True)
         Next
-        ' A dot in the folder name stays in the output path.
-        Dim id = Guid.NewGuid().ToString("N")
-        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ifcmaker-export-" & id & ".v1")).FullName
-        Dim base = Path.Combine(dir, "pier")
-        File.Copy(Path.Combine(TestUtil.Bin, "pier.ifm"), base & ".ifm")
-        ' The converter stays open until its close button: end it once its last file is written.
-        Dim closer = Threading.Tasks.Task.Run(Sub()
-                                                  Dim until = Now.AddSeconds(60)
-                                                  Do Until File.Exists(base & "_Civil3D.ifc") OrElse Now > until : Threading.Thread.Sleep(100) : Loop
-                                                  Threading.Thread.Sleep(1000)
-                                                  For Each p In Diagnostics.Process.GetProcesses()
-                                                      Try
-                                                          Dim cmd = File.ReadAllText("/proc/" & p.Id & "/cmdline")
-                                                          If cmd.Contains("IfcConverter.exe") AndAlso cmd.Contains(id) Then p.Kill()
-                                                      Catch ex As IOException
-                                                      End Try
-                                                  Next
-                                              End Sub)
-        Using f = TestUtil.Start()
-            TestUtil.Open(f, base & ".ifm")
-            Dim texts = TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "IFCdataMenuItem_Click", f, EventArgs.Empty), "はい")
-            closer.Wait()
-            Assert.Contains("評価版モード", texts) : Assert.Contains("IFCデータを", texts) : Assert.DoesNotContain("データが更新されています", texts)
-            Dim pp = ModelTests.Parts(f)
-            Dim total = pp.Item.Sum(Function(it) it.volume).ToString(Globalization.CultureInfo.InvariantCulture)
-            Assert.Equal("合計," & total, File.ReadLines(base & "_volume.csv", Text.Encoding.GetEncoding("shift_jis")).Last())
-            Assert.Equal(pp.Item.Count, File.ReadLines(base & ".ifc").Count(Function(l) l.Contains("=IFCBUILDINGELEMENTPROXY(")))
-            Assert.True(File.Exists(base & "_Civil3D.ifc"))
-        End Using
-        Directory.Delete(dir, True)
+        Try
+            ' A dot in the folder name stays in the output path.
+            Dim id = Guid.NewGuid().ToString("N")
+            Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ifcmaker-export-" & id & ".v1")).FullName
+            Dim base = Path.Combine(dir, "pier")
+            File.Copy(Path.Combine(TestUtil.Bin, "pier.ifm"), base & ".ifm")
+            ' The converter stays open until its close button: end it once its last file is written.
+            Dim closer = Threading.Tasks.Task.Run(Sub()
+                                                      Dim until = Now.AddSeconds(60)
+                                                      Do Until File.Exists(base & "_Civil3D.ifc") OrElse Now > until : Threading.Thread.Sleep(100) : Loop
+                                                      Threading.Thread.Sleep(1000)
+                                                      For Each p In Diagnostics.Process.GetProcesses()
+                                                          Try
+                                                              Dim cmd = File.ReadAllText("/proc/" & p.Id & "/cmdline")
+                                                              If cmd.Contains("IfcConverter.exe") AndAlso cmd.Contains(id) Then p.Kill()
+                                                          Catch ex As IOException
+                                                          End Try
+                                                      Next
+                                                  End Sub)
+            Using f = TestUtil.Start()
+                TestUtil.Open(f, base & ".ifm")
+                Dim texts = TestUtil.CloseDialogsDuring(Sub() TestUtil.CallPrivate(f, "IFCdataMenuItem_Click", f, EventArgs.Empty), "はい")
+                closer.Wait()
+                Assert.Contains("評価版モード", texts) : Assert.Contains("IFCデータを", texts) : Assert.DoesNotContain("データが更新されています", texts)
+                Dim pp = ModelTests.Parts(f)
+                Dim total = pp.Item.Sum(Function(it) it.volume).ToString(Globalization.CultureInfo.InvariantCulture)
+                Assert.Equal("合計," & total, File.ReadLines(base & "_volume.csv", Text.Encoding.GetEncoding("shift_jis")).Last())
+                Assert.Equal(pp.Item.Count, File.ReadLines(base & ".ifc").Count(Function(l) l.Contains("=IFCBUILDINGELEMENTPROXY(")))
+                Assert.True(File.Exists(base & "_Civil3D.ifc"))
+            End Using
+            Directory.Delete(dir, True)
+        Finally
+            copies.ForEach(AddressOf File.Delete)
+        End Try
     End Sub
 
     <Fact>
